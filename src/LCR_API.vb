@@ -1,0 +1,56 @@
+''' <summary>
+''' Field codes of the meter's measurement-setup and measurement-param words, as the form reads
+''' them: the measurement-type field follows cbMeasurementType (LCRZ 0 .. Continuity 6), the
+''' frequency field cbFreq, the test-voltage field cbVoltage and the circuit field cbCircuit.
+''' </summary>
+Public Enum LCR_PARAM_TYPE
+    PT_Z = 0
+    PT_ESR = 1
+    PT_Rp = 2
+    PT_DIODE = 3
+    PT_SWITCH = 4
+    PT_RESISTOR = 4
+    PT_RECORD = 5
+    PT_CAPACITOR = 5
+    PT_CONTINUITY = 6
+End Enum
+
+Public Enum LCR_TEST_FREQ
+    TF_100HZ = 0
+    TF_120HZ = 1
+    TF_1KHZ = 2
+    TF_10KHZ = 3
+    TF_100KHZ = 4
+    TF_1MHZ = 5
+End Enum
+
+Public Enum LCR_CIRCUIT_TYPE
+    CT_AUTO = 0
+    CT_SERIES = 1
+End Enum
+
+Public Enum LCR_INFOPART_TYPE
+    IT_REAL = 0
+End Enum
+
+Public Enum LCR_TEST_AMPLITUDE
+    DP_TEST_VOLTAGE_1V_RMS = 0
+    DP_TEST_VOLTAGE_500MV_RMS = 1
+    DP_TEST_VOLTAGE_200MV_RMS = 2
+End Enum
+
+Public Class LCR_API
+
+    ' Sort slots as LCR_INTERFACE.GetSortValue and SetSortValue take them.
+    Public Enum LCR_Sort_Value_t
+        SORT_VALUE_RS = 0
+        SORT_VALUE_LS = 1
+        SORT_VALUE_CS = 2
+    End Enum
+
+    ' The one-bit sound field of the system-info word.
+    Public Enum LCR_Sound_Setting_t
+        SOUND_PASS = 1
+    End Enum
+
+End Class
