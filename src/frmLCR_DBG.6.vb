@@ -702,10 +702,18 @@ Partial Public Class frmLCR_DBG
     End Sub
     Private Sub SaveCurrentProfile()
         Try
-
-
+            ' The counterpart of LoadCurrentProfile: the profile as it is before a test, which
+            ' btClearTestResults_Click reads back.
+            currentProfileFileName = "CurrentProfile.prf"
+            Dim sStream As Stream = File.Create(currentProfileFileName)
+            If m_mid_dataTable.TableName = "" Then
+                m_mid_dataTable.TableName = "Profile"
+            End If
+            Dim serializer As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
+            serializer.Serialize(sStream, m_mid_dataTable)
+            sStream.Close()
         Catch ex As Exception
-
+            MyLog("Exception when saving current profile:" & ex.Message)
         End Try
     End Sub
 End Class

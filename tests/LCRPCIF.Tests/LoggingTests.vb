@@ -1,0 +1,43 @@
+Public Class LoggingTests
+
+    Private Shared Function LogTable(ByVal bench As Bench) As DataTable
+        Return bench.Field(Of DataTable)("m_log_dataTable")
+    End Function
+
+    <Fact>
+    Public Sub LogsAResistorRowAndAnInductorRowWithItsQ()
+        Using bench As New Bench("R 4700")
+            bench.ConnectAndAutoset()
+            bench.Form.txbCompDesignator.Text = "R1"
+            bench.Click(bench.Form.btStartLogging)
+            Assert.Equal("Stop Logging", bench.Form.btStartLogging.Text)
+            bench.WaitFor(Function() LogTable(bench).Rows.Count >= 1)
+            Dim row As DataRow = LogTable(bench).Rows(0)
+            Assert.Equal("R1", row("Designator"))
+            Assert.Equal("1kHz", row("Freq"))
+            Assert.Equal(4700.0F, row("R(Ω)"))
+            Assert.Equal(DBNull.Value, row("L(uH)"))
+
+            bench.Click(bench.Form.btStartLogging)
+            Assert.Equal("Finish Logging", bench.Form.btStartLogging.Text)
+            bench.Click(bench.Form.btClear)
+            Assert.Equal(0, LogTable(bench).Rows.Count)
+            Assert.Equal("Start Logging", bench.Form.btStartLogging.Text)
+
+            bench.Form.cbSecondary.SelectedIndex = 1 ' D/Q/θ
+            bench.Place("L 0.01 2.5")
+            bench.Form.txbCompDesignator.Text = "L1"
+            bench.Ticks(2)
+            bench.Click(bench.Form.btStartLogging)
+            bench.WaitFor(Function() LogTable(bench).Rows.Count >= 1)
+            row = LogTable(bench).Rows(0)
+            Assert.Equal("L1", row("Designator"))
+            Assert.Equal("SERIES", row("Circuit Mode"))
+            Assert.Equal(10000.0, CDbl(row("L(uH)")), 1)
+            ' Q = 2π·1 kHz·10 mH / 2.5 Ω
+            Assert.Equal(25.13, CDbl(row("Q")), 2)
+            Assert.Equal(DBNull.Value, row("D"))
+        End Using
+    End Sub
+
+End Class

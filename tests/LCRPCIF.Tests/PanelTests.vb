@@ -1,0 +1,47 @@
+Public Class PanelTests
+
+    Private Shared Function Reading(ByVal meter As LCR_INTERFACE) As String
+        Dim freq As String = Nothing, cm As String = Nothing, unit As String = Nothing
+        Dim r, l, c, z, rs, rp, d, q, theta, esr, dcr As Nullable(Of Single)
+        Dim value As Single
+        If Not meter.GetLogValues(0, freq, cm, r, l, c, z, rs, rp, d, q, theta, esr, dcr, value, unit) Then Return Nothing
+        Return freq & " " & value & " " & unit
+    End Function
+
+    <Fact>
+    Public Sub ConnectsShowsTheVersionsAndFollowsTheMeter()
+        Using bench As New Bench("L 0.01 2.5")
+            bench.WaitFor(Function() Reading(bench.Meter) IsNot Nothing)
+            Assert.Equal("1kHz 1E+07 nH", Reading(bench.Meter))
+            Assert.Equal("Hardware version:1.2", bench.Form.lbHardwareV.Text)
+            Assert.Equal("Software version:2.05", bench.Form.lbSoftwareV.Text)
+
+            ' A click on the form measures at once.
+            bench.Place("R 4700")
+            bench.Raise(bench.Form, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 500, 500, 0))
+            Assert.Equal("1kHz 4700000 mΩ", Reading(bench.Meter))
+
+            File.Delete(bench.Probes)
+            bench.WaitFor(Function() Not bench.Meter.isOpen)
+            Assert.Equal("DEVICE DISCONNECTED", bench.Field(Of String)("GUI_Message"))
+            bench.Ticks(1)
+            Assert.Equal(2, CInt(bench.Meter.GetMeasurementStatus()))
+
+            bench.Place("C 100e-9 0.5")
+            bench.WaitFor(Function() Reading(bench.Meter) IsNot Nothing)
+            Assert.Equal("1kHz 100000 pF", Reading(bench.Meter))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ClosingTheWindowDisconnects()
+        Dim meter As LCR_INTERFACE
+        Using bench As New Bench("R 100")
+            bench.WaitFor(Function() bench.Meter.isOpen)
+            meter = bench.Meter
+        End Using
+        Assert.False(meter.isOpen)
+        Assert.False(meter.LCR_SyncWith_GUI())
+    End Sub
+
+End Class
