@@ -67,7 +67,9 @@ Partial Public Class frmLCR_DBG
         If mIcomponentIndex <> -1 Then
 
 
-            dgvLCRZab.Rows.Remove(dgvLCRZab.Rows(mIcomponentIndex))
+            ' Deletes the bound row itself, as removing a bound grid row does on .NET; Mono's
+            ' DataGridView would only drop the grid row and leave it in m_mid_dataTable.
+            CType(dgvLCRZab.Rows(mIcomponentIndex).DataBoundItem, DataRowView).Delete()
 
 
             If mIcomponentIndex > 0 Then
