@@ -1,5 +1,16 @@
 Public Class ConfigurationTests
 
+    ' Type, primary, secondary, frequency, voltage, phase angle, continuity and circuit, as the
+    ' meter holds them, read through a new link once the window is closed.
+    Private Shared Function Setup(ByVal bench As Bench) As Integer()
+        Dim meter As LCR_INTERFACE = bench.CloseAndReadMeter()
+        Dim continuity As UInteger
+        meter.MSMSetup_GetContinuity(continuity)
+        meter.DisconnectFromLCR()
+        Return {meter.ReadSetupMeasurementType(), meter.ReadSetupPrimaryType(), meter.ReadSetupSecondaryType(), meter.ReadSetupTestFrequency(),
+                meter.ReadSetupTestVoltage(), meter.ReadSetupPhaseAngle(), CInt(continuity), meter.ReadSetupCircuitType()}
+    End Function
+
     <Fact>
     Public Sub MeasurementSetupReachesTheMeterAndAutosetResetsIt()
         Using bench As New Bench("C 100e-9 0.5")
@@ -16,21 +27,11 @@ Public Class ConfigurationTests
                 .cbMeasurementType.SelectedIndex = 1
             End With
             bench.Ticks(2)
-            Dim meter As LCR_INTERFACE = bench.CloseAndReadMeter()
-            Dim continuity As UInteger
-            meter.MSMSetup_GetContinuity(continuity)
-            Assert.Equal({1, 3, 1, 4, 2, 4, 5, 2}, {meter.ReadSetupMeasurementType(), meter.ReadSetupPrimaryType(), meter.ReadSetupSecondaryType(),
-                         meter.ReadSetupTestFrequency(), meter.ReadSetupTestVoltage(), meter.ReadSetupPhaseAngle(), CInt(continuity), meter.ReadSetupCircuitType()})
-            meter.DisconnectFromLCR()
+            Assert.Equal({1, 3, 1, 4, 2, 4, 5, 2}, Setup(bench))
         End Using
         Using bench As New Bench("C 100e-9 0.5")
             bench.ConnectAndAutoset()
-            Dim meter As LCR_INTERFACE = bench.CloseAndReadMeter()
-            Dim continuity As UInteger
-            meter.MSMSetup_GetContinuity(continuity)
-            Assert.Equal({0, 0, 0, 0, 0, 2, 3, 0}, {meter.ReadSetupMeasurementType(), meter.ReadSetupPrimaryType(), meter.ReadSetupSecondaryType(),
-                         meter.ReadSetupTestFrequency(), meter.ReadSetupTestVoltage(), meter.ReadSetupPhaseAngle(), CInt(continuity), meter.ReadSetupCircuitType()})
-            meter.DisconnectFromLCR()
+            Assert.Equal({0, 0, 0, 0, 0, 2, 3, 0}, Setup(bench))
         End Using
     End Sub
 

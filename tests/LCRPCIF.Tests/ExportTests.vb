@@ -2,18 +2,24 @@ Imports ClosedXML.Excel
 
 Public Class ExportTests
 
+    ' Logs until the table holds rows rows, then stops logging.
+    Private Shared Function Log(ByVal bench As Bench, ByVal rows As Integer) As DataTable
+        Dim table As DataTable = bench.Field(Of DataTable)("m_log_dataTable")
+        bench.Click(bench.Form.btStartLogging)
+        bench.WaitFor(Function() table.Rows.Count >= rows)
+        bench.Click(bench.Form.btStartLogging)
+        Return table
+    End Function
+
     <Fact>
     Public Sub ExportsTheLogToAnXlsxSheet()
         Using bench As New Bench("R 4700")
             bench.ConnectAndAutoset()
-            bench.Click(bench.Form.btStartLogging)
-            bench.WaitFor(Function() bench.Field(Of DataTable)("m_log_dataTable").Rows.Count >= 2)
-            bench.Click(bench.Form.btStartLogging)
+            Dim table As DataTable = Log(bench, 2)
             bench.FileName = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".xlsx")
             bench.Click(bench.Form.btExport)
 
             Assert.Equal("Export Data Successfully!", bench.Messages.Last())
-            Dim table As DataTable = bench.Field(Of DataTable)("m_log_dataTable")
             Using book As New XLWorkbook(bench.FileName)
                 Dim sheet As IXLWorksheet = book.Worksheet("LOG")
                 Assert.Equal("Time", sheet.Cell(1, 1).GetString())
@@ -30,17 +36,13 @@ Public Class ExportTests
     Public Sub ExportsBothTablesOrSaysThereIsNoData()
         Using bench As New Bench("R 4700")
             bench.ConnectAndAutoset()
-            bench.Click(bench.Form.btStartLogging)
-            bench.WaitFor(Function() bench.Field(Of DataTable)("m_log_dataTable").Rows.Count >= 1)
-            bench.Click(bench.Form.btStartLogging)
+            Log(bench, 1)
             bench.Click(bench.Form.btExport)
             Assert.Equal("No data to export.", bench.Messages.Last())
 
             ' Logging fills one table a run; the sort rows here stand for an earlier run.
             bench.Click(bench.Form.btClear)
-            bench.Click(bench.Form.btStartLogging)
-            bench.WaitFor(Function() bench.Field(Of DataTable)("m_log_dataTable").Rows.Count >= 2)
-            bench.Click(bench.Form.btStartLogging)
+            Log(bench, 2)
             Dim sort As DataTable = bench.Field(Of DataTable)("m_sort_dataTable")
             sort.Rows.Add(DateTime.Now, "R1", "Sorting", "1kHz", Nothing, 4700.0F)
             sort.Rows.Add(DateTime.Now, "R2", "Sorting", "1kHz", Nothing, 5000.0F)

@@ -40,4 +40,40 @@ Public Class LoggingTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub LoggingModesDecideWhenRowsAreAdded()
+        Using bench As New Bench("R 4700")
+            bench.ConnectAndAutoset()
+            Dim rows As DataRowCollection = LogTable(bench).Rows
+            bench.Form.cbLoggingMode.SelectedIndex = 1
+            Assert.True(bench.Form.nudLoggingCount.Enabled)
+            bench.Form.nudLoggingCount.Value = 2
+            bench.Click(bench.Form.btStartLogging)
+            bench.WaitFor(Function() bench.Form.btStartLogging.Text = "Finish Logging")
+            Assert.Equal(2, rows.Count)
+
+            bench.Click(bench.Form.btClear)
+            bench.Form.cbLoggingMode.SelectedIndex = 2
+            bench.Click(bench.Form.btStartLogging)
+            bench.Ticks(3)
+            Assert.Equal(0, rows.Count)
+            bench.Raise(bench.Form, "OnKeyDown", New KeyEventArgs(Keys.R))
+            Assert.Equal("Press R Key", rows.Cast(Of DataRow)().Single()("Mode"))
+            bench.Click(bench.Form.btStartLogging)
+
+            bench.Click(bench.Form.btClear)
+            bench.Click(bench.Form.btAutoSetLogging)
+            Assert.Equal(0, bench.Form.cbLoggingMode.SelectedIndex)
+            bench.Click(bench.Form.btStartLogging)
+            bench.WaitFor(Function() rows.Count >= 1)
+            bench.Click(bench.Form.btHold)
+            Assert.Equal("Resume", bench.Form.btHold.Text)
+            Dim held As Integer = rows.Count
+            bench.Ticks(3)
+            Assert.Equal(held, rows.Count)
+            bench.Click(bench.Form.btHold)
+            bench.WaitFor(Function() rows.Count > held)
+        End Using
+    End Sub
+
 End Class
