@@ -264,7 +264,8 @@ Public Class LCR_INTERFACE
             ElseIf m_primary_type = 1 Then ' ANTBF_PRI_R
                 theta = m_secondary_value
             ElseIf m_primary_type = 2 Then ' ANTBF_PRI_L
-                q = m_secondary_value
+                ' The meter sends 1/Q for L, as GetLogValues reads it.
+                If m_secondary_value <> 0.0 Then q = 1.0 / m_secondary_value
                 If m_circuit_mode = 1 Then ' ANTBF_CM_SERIES
                     cm = "SERIES"
                 Else

@@ -4,6 +4,7 @@ Public Class InterfaceTests
 
     Private ReadOnly probes As String = Path.Combine(Path.GetTempPath(), "lcr-link-probes.txt")
     Private ReadOnly meter As New LCR_INTERFACE()
+    Private q As Nullable(Of Single)
 
     Public Sub New()
         File.WriteAllText(probes, "R 105")
@@ -15,7 +16,7 @@ Public Class InterfaceTests
 
     Private Function Verdict(ByVal measurementType As Integer, ByVal reference As Single, ByVal tolerance As Single, ByVal threshold As Single) As String
         Dim freq As String = Nothing, cm As String = Nothing, unit As String = Nothing, passed As String = Nothing
-        Dim r, l, c, rs, rp, d, q, theta As Nullable(Of Single)
+        Dim r, l, c, rs, rp, d, theta As Nullable(Of Single)
         Dim value As Single
         If Not meter.GetSortValues(measurementType, reference, "mΩ", tolerance, threshold, freq, cm, r, l, c, rs, rp, d, q, theta, value, unit, passed) Then Return Nothing
         Return passed
@@ -36,6 +37,17 @@ Public Class InterfaceTests
         Assert.True(meter.GetPrimaryAndSecondaryValue2())
         Assert.Equal(1, CInt(meter.GetMeasurementStatus()))
         Assert.Null(Verdict(4, 70001, 0.5F, 0))
+    End Sub
+
+    <Fact>
+    Public Sub SortValuesGiveTheQOfAnInductorAsTheLogDoes()
+        File.WriteAllText(probes, "L 0.01 2.5")
+        meter.MSMSetup_SetPrimaryType(2)
+        meter.MSMSetup_SetSecondaryType(1)
+        Assert.True(meter.GetPrimaryAndSecondaryValue2())
+        Assert.Equal("PASS", Verdict(4, 10000000.0F, 0.01F, 0))
+        ' Q = 2π·1 kHz·10 mH / 2.5 Ω
+        Assert.Equal(25.13, CDbl(q), 2)
     End Sub
 
     <Fact>
