@@ -47,7 +47,8 @@ Public Module FTD2XX
     Private lastHandle As Integer
     Private pending As Byte() = {}
 
-    ' The meter's words and values
+    ' The meter's words and values; its system word: contrast 4, sound on, timeout 1, hardware 1.2,
+    ' software 2.05, battery 12 of 15
     Private setupWord As UInteger = &H1B48000UI
     Private paramWord As UInteger
     Private systemWord As UInteger = (4UI << 1) Or (1UI << 5) Or (1UI << 6) Or (1UI << 9) Or (2UI << 11) Or (2UI << 14) Or (5UI << 17) Or (12UI << 22)
@@ -98,8 +99,9 @@ Public Module FTD2XX
     End Function
 
     Public Function FT_Purge(ByVal handle As Integer, ByVal mask As Integer) As Integer
-        If Status(handle) = FT_OK Then pending = New Byte() {}
-        Return Status(handle)
+        Dim result As Integer = Status(handle)
+        If result = FT_OK Then pending = New Byte() {}
+        Return result
     End Function
 
     Public Function FT_SetBaudRate(ByVal handle As Integer, ByVal baudRate As Integer) As Integer
@@ -132,7 +134,8 @@ Public Module FTD2XX
     ''' </summary>
     Public Function FT_Write_Bytes(ByVal handle As Integer, ByRef buffer As Byte, ByVal count As Integer, ByRef written As Integer) As Integer
         written = 0
-        If Status(handle) <> FT_OK Then Return Status(handle)
+        Dim result As Integer = Status(handle)
+        If result <> FT_OK Then Return result
         Dim frame(count - 1) As Byte
         For i As Integer = 0 To count - 1
             frame(i) = Unsafe.Add(buffer, i)
@@ -144,7 +147,8 @@ Public Module FTD2XX
 
     Public Function FT_Read_Bytes(ByVal handle As Integer, ByRef buffer As Byte, ByVal count As Integer, ByRef read As Integer) As Integer
         read = 0
-        If Status(handle) <> FT_OK Then Return Status(handle)
+        Dim result As Integer = Status(handle)
+        If result <> FT_OK Then Return result
         read = Math.Min(count, pending.Length)
         For i As Integer = 0 To read - 1
             Unsafe.Add(buffer, i) = pending(i)
