@@ -11,12 +11,14 @@ Public Class PanelTests
     <Fact>
     Public Sub ConnectsShowsTheVersionsAndFollowsTheMeter()
         Using bench As New Bench("L 0.01 2.5")
-            bench.WaitFor(Function() Reading(bench.Meter) IsNot Nothing)
+            ' The meter keeps the settings an earlier run left; Autoset brings back its defaults,
+            ' and a click on the form measures at once.
+            bench.ConnectAndAutoset()
+            bench.Raise(bench.Form, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 500, 500, 0))
             Assert.Equal("1kHz 1E+07 nH", Reading(bench.Meter))
             Assert.Equal("Hardware version:1.2", bench.Form.lbHardwareV.Text)
             Assert.Equal("Software version:2.05", bench.Form.lbSoftwareV.Text)
 
-            ' A click on the form measures at once.
             bench.Place("R 4700")
             bench.Raise(bench.Form, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 500, 500, 0))
             Assert.Equal("1kHz 4700000 mΩ", Reading(bench.Meter))
