@@ -1,7 +1,9 @@
 ' Stand-in for the FTDI D2XX driver and the LCR meter behind it. Neither the driver nor the meter
 ' is on these machines, so this module plays both: one USB link to a meter whose probes hold the
 ' component described in the text file named by the environment variable LCR_METER. The link is
-' there only while that file exists. The file is read again at each measurement:
+' there only while that file exists; an open handle that has seen it away keeps failing until it
+' is closed, as a D2XX handle does once its device is gone. The file is read again at each
+' measurement:
 '   R 4700          a resistor, in ohms
 '   L 0.01 2.5      an inductor, in henries, with its series resistance in ohms
 '   C 100e-9 0.5    a capacitor, in farads, with its series resistance in ohms
@@ -45,6 +47,7 @@ Public Module FTD2XX
 
     Private openHandle As Integer
     Private lastHandle As Integer
+    Private lost As Boolean
     Private pending As Byte() = {}
 
     ' The meter's words and values; its system word: contrast 4, sound on, timeout 1, hardware 1.2,
@@ -64,7 +67,8 @@ Public Module FTD2XX
 
     Private Function Status(ByVal handle As Integer) As Integer
         If handle = 0 OrElse handle <> openHandle Then Return DEVICE_NOT_FOUND
-        If Not Present() Then Return IO_ERROR
+        If Not Present() Then lost = True
+        If lost Then Return IO_ERROR
         Return FT_OK
     End Function
 
@@ -84,6 +88,7 @@ Public Module FTD2XX
         lastHandle += 1
         openHandle = lastHandle
         handle = openHandle
+        lost = False
         pending = New Byte() {}
         Return FT_OK
     End Function
@@ -223,7 +228,8 @@ Public Module FTD2XX
     ''' <summary>
     ''' Measures the component with the setup word's type, primary, circuit, secondary and
     ''' frequency fields, and sets the param word and the values as LCR_INTERFACE reads them:
-    ''' R and Z in mΩ, L in nH, C in pF; Rs/Rp in mΩ, D (1/Q for L) or θ in degrees.
+    ''' R and Z in mΩ, L in nH, C in pF; as the secondary, θ in degrees for R and Z, and Rs/Rp in mΩ
+    ''' or D (1/Q for L) for L and C.
     ''' </summary>
     Private Sub Measure()
         Dim mode As UInteger = setupWord And 7UI
@@ -285,12 +291,12 @@ Public Module FTD2XX
             Case Else
                 primary = Math.Sqrt(z2) * 1000.0
         End Select
-        If secondaryType = 0 Then
-            secondary = resistance * 1000.0
-        ElseIf primaryType = 2 OrElse primaryType = 3 Then
-            secondary = r / Math.Abs(x)
-        Else
+        If primaryType = 1 OrElse primaryType = 4 Then
             secondary = Math.Atan2(x, r) * 180.0 / Math.PI
+        ElseIf secondaryType = 0 Then
+            secondary = resistance * 1000.0
+        Else
+            secondary = r / Math.Abs(x)
         End If
 
         Dim fields As UInteger = (primaryType << 3) Or (circuit << 6) Or (secondaryType << 8) Or (frequency << 9) Or mode

@@ -16,6 +16,7 @@ Public Class LoggingTests
             Assert.Equal("R1", row("Designator"))
             Assert.Equal("1kHz", row("Freq"))
             Assert.Equal(4700.0F, row("R(Ω)"))
+            Assert.Equal(0.0F, row("θ(deg)"))
             Assert.Equal(DBNull.Value, row("L(uH)"))
 
             bench.Click(bench.Form.btStartLogging)

@@ -10,6 +10,7 @@ Public Class PanelTests
 
     <Fact>
     Public Sub ConnectsShowsTheVersionsAndFollowsTheMeter()
+        Dim meter As LCR_INTERFACE
         Using bench As New Bench("L 0.01 2.5")
             ' The meter keeps the settings an earlier run left; Autoset brings back its defaults,
             ' and a click on the form measures at once.
@@ -23,16 +24,25 @@ Public Class PanelTests
             bench.Raise(bench.Form, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 500, 500, 0))
             Assert.Equal("1kHz 4700000 mΩ", Reading(bench.Meter))
 
-            File.Delete(bench.Probes)
-            bench.WaitFor(Function() Not bench.Meter.isOpen)
+            ' The meter is unplugged in the middle of a reading, as a real unplug can land.
+            Dim unplug As New Threading.Thread(Sub()
+                                                   Threading.Thread.Sleep(250)
+                                                   File.Delete(bench.Probes)
+                                               End Sub)
+            unplug.Start()
+            bench.Raise(bench.Form, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 500, 500, 0))
+            unplug.Join()
+            Assert.False(bench.Meter.isOpen)
+            bench.WaitFor(Function() CInt(bench.Meter.GetMeasurementStatus()) = 2)
             Assert.Equal("DEVICE DISCONNECTED", bench.Field(Of String)("GUI_Message"))
-            bench.Ticks(1)
-            Assert.Equal(2, CInt(bench.Meter.GetMeasurementStatus()))
 
             bench.Place("C 100e-9 0.5")
             bench.WaitFor(Function() Reading(bench.Meter) IsNot Nothing)
             Assert.Equal("1kHz 100000 pF", Reading(bench.Meter))
+            Assert.True(bench.Meter.isOpen)
+            meter = bench.Meter
         End Using
+        Assert.False(meter.isOpen)
     End Sub
 
     <Fact>
