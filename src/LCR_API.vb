@@ -15,6 +15,9 @@ Public Enum LCR_PARAM_TYPE
     PT_CONTINUITY = 6
 End Enum
 
+' The frequency field's codes in cbFreq's order: 0 Auto (at 1 kHz), 1 100 Hz, 2 120 Hz, 3 1 kHz,
+' 4 10 kHz, 5 100 kHz, as TEST_FREQU in LCR_INTERFACE reads them. DrawScreen labels the codes so;
+' the member names do not give the frequencies.
 Public Enum LCR_TEST_FREQ
     TF_100HZ = 0
     TF_120HZ = 1

@@ -3,7 +3,7 @@ Imports System.Threading
 ''' <summary>
 ''' Keeps local copies of the meter's bit-packed words (measurement setup, measurement param, system
 ''' info, calibration) and exchanges them in 8-byte frames. The setters store the previous word in
-''' the matching _pr field.
+''' the matching _pr field when they change it.
 ''' </summary>
 Public Class LCR_INTERFACE
 
@@ -68,7 +68,7 @@ Public Class LCR_INTERFACE
                 DateTime.Now.ToString("yyyy/MM/dd HH:mm:ss") & " XXX " & msg
                 )
         Catch ex As Exception
-            MyLog("Exception in MyLog:" + ex.Message)
+            Debug.WriteLine("Exception in MyLog:" + ex.Message)
         End Try
 
     End Sub
@@ -410,10 +410,10 @@ Public Class LCR_INTERFACE
         ' This is a read-modify-write of one bit field: the bits in parameter are cleared, then
         ' value masked by parameter is ORed in, so value must already be shifted into position.
         ' Bits outside the mask are dropped. For example, MSMSetup_SetTestFrequency(9) gives 9 <<
-        ' 9 = &H1200, And &HE00 = &H200, so the field reads back 1. The old word goes to
-        ' msm_setup_flags_pr, so a change makes the two differ and HandleTimerEvent sends the word
-        ' on its next tick.
-        msm_setup_flags_pr = msm_setup_flags
+        ' 9 = &H1200, And &HE00 = &H200, so the field reads back 1. When the field changes, the
+        ' old word goes to msm_setup_flags_pr, so the two differ and HandleTimerEvent sends the
+        ' word on its next tick; a later call that changes nothing keeps that difference.
+        If (msm_setup_flags And parameter) <> (parameter And value) Then msm_setup_flags_pr = msm_setup_flags
         msm_setup_flags = msm_setup_flags And (&HFFFFFFFFUL Xor parameter)
         msm_setup_flags = msm_setup_flags Or (parameter And value)
     End Sub
@@ -519,7 +519,7 @@ Public Class LCR_INTERFACE
     End Function
 
     Private Sub SetSystemInfo(ByVal parameter As UInteger, ByVal value As UInteger)
-        sys_info_flags_pr = sys_info_flags
+        If (sys_info_flags And parameter) <> (parameter And value) Then sys_info_flags_pr = sys_info_flags
         sys_info_flags = sys_info_flags And (&HFFFFFFFFUL Xor parameter)
         sys_info_flags = sys_info_flags Or (parameter And value)
     End Sub
@@ -1038,7 +1038,7 @@ Public Class LCR_INTERFACE
     Public Function SYSInfo_GetRevisionInfo(ByRef str As String) As Boolean
         str = "HWR" & (GetSystemInfo(&H600) >> 9) & "." & (GetSystemInfo(&H3800) >> 11)
         If (GetSystemInfo(&H3E0000) >> 17) < 10 Then
-            str = str & "  SWR" & (GetSystemInfo(&H1C000) >> 14) & ". 0" & (GetSystemInfo(&H3E0000) >> 17)
+            str = str & "  SWR" & (GetSystemInfo(&H1C000) >> 14) & ".0" & (GetSystemInfo(&H3E0000) >> 17)
 
         Else
             str = str & "  SWR" & (GetSystemInfo(&H1C000) >> 14) & "." & (GetSystemInfo(&H3E0000) >> 17)
@@ -1092,9 +1092,9 @@ Public Class LCR_INTERFACE
 
     'Get measurement values from LCR
     Public Function GetPrimaryAndSecondaryValue(ByRef priVal As Single, ByRef priValType As Integer, ByRef priValTestFq As Integer, ByRef secVal As Single, ByRef secValType As Integer, ByRef circuitModel As Integer) As Byte
-        ' Return codes: 0 values read, 1 overload bit &H1000000 set, 2 the start command failed or
-        ' the status field held anything other than &H800000, 3 no status within the polls, 4
-        ' values read while the function field is 3.
+        ' Return codes: 0 values read, 1 overload bit &H1000000 set, 2 the start command or a read
+        ' failed or the status field held anything other than &H800000, 3 no status within the
+        ' polls, 4 values read while the function field is 3.
         Dim waitCnt As Byte = 2
         GetPrimaryAndSecondaryValue = 0
 
@@ -1112,7 +1112,7 @@ Public Class LCR_INTERFACE
             End If
             GetPrimaryAndSecondaryValue = 0
             If (LCR_SyncWith_GUI = False) Then
-                GetPrimaryAndSecondaryValue = 2
+                Return 2
             End If  ' Get new value to read back
             System.Threading.Thread.Sleep(100)
             waitCnt -= 1
@@ -1128,7 +1128,7 @@ Public Class LCR_INTERFACE
                 If (LCR_SyncWith_GUI() = False) Then  ' Get new value to read back
                 End If
             End If
-            LCR_SyncWith_GUI()
+            If (LCR_SyncWith_GUI() = False) Then Return 2
             ' All outputs come from the measurement-param word and from primaryValue and
             ' secondaryValue as last stored by a successful LCR_SyncWith_GUI, not from the setup
             ' word.
@@ -1161,7 +1161,7 @@ Public Class LCR_INTERFACE
             End If
             GetPrimaryValue = 0
             If (LCR_SyncWith_GUI = False) Then
-                GetPrimaryValue = 2 'Connection lost
+                Return 2 'Connection lost
             End If  ' Get new value to read back
             System.Threading.Thread.Sleep(100)
             waitCnt -= 1

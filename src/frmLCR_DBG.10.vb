@@ -200,14 +200,14 @@ Partial Public Class frmLCR_DBG
             If (IO.File.Exists(currentProfileFileName) = True) Then
 
                 ' Get a stream to read the object.
-                Dim myStream As IO.Stream = IO.File.OpenRead(currentProfileFileName)
+                Using myStream As IO.Stream = IO.File.OpenRead(currentProfileFileName)
 
-                ' Construct a formatter to read the stream.
-                Dim deserializer As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
+                    ' The XML with schema that SaveCurrentProfile and btSaveProfile write.
+                    Dim loadedTable As New DataTable
 
-                m_mid_dataTable = deserializer.Deserialize(myStream)
-                ' Close the stream.
-                myStream.Close()
+                    loadedTable.ReadXml(myStream)
+                    m_mid_dataTable = loadedTable
+                End Using
 
                 dgvLCRZab.DataSource = m_mid_dataTable
 
@@ -327,7 +327,9 @@ Partial Public Class frmLCR_DBG
 
         End If
 
-        If (TabControlSettings.SelectedIndex = 3) Then
+        ' A disabled MultipleID page, as while logging, is shown only: resetting the setup would
+        ' stop the readings of a logging run.
+        If (TabControlSettings.SelectedIndex = 3) AndAlso TabControlSettings.TabPages(3).Enabled Then
 
             If (lcr_if.MSMSetup_SetToDefault()) Then
 

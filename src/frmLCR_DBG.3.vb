@@ -128,12 +128,12 @@ Partial Public Class frmLCR_DBG
         Try
             Dim ret As String = ""
             If lcr_if.SYSInfo_GetRevisionInfo(ret) Then
-                ' The reply needs at least four space-separated words, with words 0 and 2 at least
+                ' The reply needs at least three space-separated words, with words 0 and 2 at least
                 ' three characters long. A shorter reply throws here and only the catch below logs
                 ' it.
                 Dim words As String() = Split(ret, " ")
                 lbHardwareV.Text = "Hardware version:" & words(0).Remove(0, 3)
-                lbSoftwareV.Text = "Software version:" & words(2).Remove(0, 3) & words(3)
+                lbSoftwareV.Text = "Software version:" & words(2).Remove(0, 3)
                 lbDeviceModel.Text = "Device Model: LCR-Pro1"
                 MyLog("getVersion() called:" & ret)
             Else

@@ -559,9 +559,9 @@ Partial Public Class frmLCR_DBG
                     End If
 
 
-                    ' The mode column gets cbLoggingMode.Text here, while LOG() writes getMode();
-                    ' the setup 7 = 2 blanking in LOG() is not repeated here.
-                    m_log_dataTable.Rows.Add(DateTime.Now, getDUT(), cbLoggingMode.Text, m_freq, m_cm, m_r, m_l, m_c, m_z, m_rs, m_rp, m_d, m_q, m_theta, m_esr, m_dcr)
+                    ' The mode column gets getMode(), as in LOG(); the setup 7 = 2 blanking in
+                    ' LOG() is not repeated here.
+                    m_log_dataTable.Rows.Add(DateTime.Now, getDUT(), getMode(), m_freq, m_cm, m_r, m_l, m_c, m_z, m_rs, m_rp, m_d, m_q, m_theta, m_esr, m_dcr)
                 Else
                     MsgBox("Data Is out Of range And cannot be recorded.")
 

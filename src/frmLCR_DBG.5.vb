@@ -629,11 +629,10 @@ Partial Public Class frmLCR_DBG
                         m_ref_unit = "mΩ"
                         MyLog("m_ref_value =" + CType(Convert.ToSingle(txbInputR.Text) * (1000 ^ cbRUnit.SelectedIndex), String))
 
-                        ' Only an exception is reported here. The return value of SetSortValue is
-                        ' ignored, and the label and readTimer are still updated after a failed
-                        ' send.
+                        ' A send the meter refuses and an exception are both reported here; the
+                        ' label and readTimer are still updated after a failed send.
                         Try
-                            lcr_if.SetSortValue(LCR_API.LCR_Sort_Value_t.SORT_VALUE_RS, m_ref_value)
+                            If lcr_if.SetSortValue(LCR_API.LCR_Sort_Value_t.SORT_VALUE_RS, m_ref_value) = False Then MsgBox("Cannot set sort value.")
                         Catch ex As Exception
                             MsgBox("Cannot set sort value.")
                         End Try
@@ -682,7 +681,7 @@ Partial Public Class frmLCR_DBG
                         MyLog("m_ref_value =" + CType(Convert.ToSingle(txbInputL.Text) * (1000 ^ cbLUnit.SelectedIndex), String))
 
                         Try
-                            lcr_if.SetSortValue(LCR_API.LCR_Sort_Value_t.SORT_VALUE_LS, m_ref_value)
+                            If lcr_if.SetSortValue(LCR_API.LCR_Sort_Value_t.SORT_VALUE_LS, m_ref_value) = False Then MsgBox("Cannot set sort value.")
                         Catch ex As Exception
                             MsgBox("Cannot set sort value.")
                         End Try
@@ -727,7 +726,7 @@ Partial Public Class frmLCR_DBG
                         MyLog("m_reference =" + CType(Convert.ToSingle(txbInputC.Text) * (1000 ^ cbCUnit.SelectedIndex), String))
 
                         Try
-                            lcr_if.SetSortValue(LCR_API.LCR_Sort_Value_t.SORT_VALUE_CS, m_ref_value)
+                            If lcr_if.SetSortValue(LCR_API.LCR_Sort_Value_t.SORT_VALUE_CS, m_ref_value) = False Then MsgBox("Cannot set sort value.")
                         Catch ex As Exception
                             MsgBox("Cannot set sort value.")
                         End Try

@@ -23,7 +23,7 @@ Partial Public Class frmLCR_DBG
                 Settings = cbSecondary.SelectedIndex
                 MyLog("SET SECONDARY SETTING:" & Settings)
                 ' MenuHighlight marks a value the meter accepted, and WindowText marks one it
-                ' rejected.
+                ' rejected or that could not be set.
                 If lcr_if.MSMSetup_SetSecondaryType(Settings) = False Then
                     MyLog("Failed to SET SECONDARY SETTING, exit.")
                     cbSecondary.ForeColor = SystemColors.WindowText
@@ -36,7 +36,7 @@ Partial Public Class frmLCR_DBG
 
             Catch ex As Exception
                 MyLog("Exception set cbSecondary:" & ex.Message)
-                cbSecondary.ForeColor = SystemColors.MenuHighlight
+                cbSecondary.ForeColor = SystemColors.WindowText
             End Try
         End If
 
@@ -59,7 +59,7 @@ Partial Public Class frmLCR_DBG
 
             Catch ex As Exception
                 MyLog("Exception set  cbFreq:" & ex.Message)
-                cbFreq.ForeColor = SystemColors.MenuHighlight
+                cbFreq.ForeColor = SystemColors.WindowText
             End Try
         End If
 
@@ -79,7 +79,7 @@ Partial Public Class frmLCR_DBG
 
             Catch ex As Exception
                 MyLog("Exception set cbVoltage:" & ex.Message)
-                cbVoltage.ForeColor = SystemColors.MenuHighlight
+                cbVoltage.ForeColor = SystemColors.WindowText
             End Try
         End If
 
@@ -103,7 +103,7 @@ Partial Public Class frmLCR_DBG
 
             Catch ex As Exception
                 MyLog("Exception set cbPhaseAngle:" & ex.Message)
-                cbPhaseAngle.ForeColor = SystemColors.MenuHighlight
+                cbPhaseAngle.ForeColor = SystemColors.WindowText
             End Try
         End If
 
@@ -126,7 +126,7 @@ Partial Public Class frmLCR_DBG
 
             Catch ex As Exception
                 MyLog("Exception set cbContinuityThreshold:" & ex.Message)
-                cbContinuityThreshold.ForeColor = SystemColors.MenuHighlight
+                cbContinuityThreshold.ForeColor = SystemColors.WindowText
             End Try
         End If
 
@@ -147,7 +147,7 @@ Partial Public Class frmLCR_DBG
 
             Catch ex As Exception
                 MyLog("Exception set cbCircuit:" & ex.Message)
-                cbCircuit.ForeColor = SystemColors.MenuHighlight
+                cbCircuit.ForeColor = SystemColors.WindowText
             End Try
         End If
 
@@ -170,7 +170,7 @@ Partial Public Class frmLCR_DBG
 
             Catch ex As Exception
                 MyLog("Exception set cbTolerance:" & ex.Message)
-                cbTolerance.ForeColor = SystemColors.MenuHighlight
+                cbTolerance.ForeColor = SystemColors.WindowText
             End Try
         End If
 
@@ -203,7 +203,7 @@ Partial Public Class frmLCR_DBG
                 lcr_if.SetSortValue(2, m_ref_value)
 
             End If
-            lbCurrentValue.Text = ComponentValueToString(m_ref_value, 0, 1, False)
+            lbCurrentValue.Text = ComponentValueToString(m_ref_value, 0, cbPrimary.SelectedIndex, False)
 
 
         Catch ex As Exception
@@ -216,13 +216,13 @@ Partial Public Class frmLCR_DBG
             MsgBox("Please input valid number")
         Else
             ' The outer Try catches a bad number and exits before the label changes. The inner Try
-            ' catches a meter failure, after which the label still shows the new value.
+            ' reports a meter failure, after which the label still shows the new value.
             Try
                 m_ref_value = Convert.ToSingle(txbInputR.Text) * (1000 ^ cbRUnit.SelectedIndex)
                 m_ref_unit = "mΩ"
                 MyLog("m_ref_value =" & (Convert.ToSingle(txbInputR.Text) * (1000 ^ cbRUnit.SelectedIndex)))
                 Try
-                    lcr_if.SetSortValue(0, m_ref_value)
+                    If lcr_if.SetSortValue(0, m_ref_value) = False Then MsgBox("Cannot set sort value.")
 
                 Catch ex As Exception
                     MsgBox("Cannot set sort value.")
@@ -247,7 +247,7 @@ Partial Public Class frmLCR_DBG
                 m_ref_unit = "nH"
                 MyLog("m_ref_value =" & (Convert.ToSingle(txbInputL.Text) * (1000 ^ cbLUnit.SelectedIndex)))
                 Try
-                    lcr_if.SetSortValue(1, m_ref_value)
+                    If lcr_if.SetSortValue(1, m_ref_value) = False Then MsgBox("Cannot set sort value.")
 
                 Catch ex As Exception
                     MsgBox("Cannot set sort value.")
@@ -274,7 +274,7 @@ Partial Public Class frmLCR_DBG
                 MyLog("m_reference =" & (Convert.ToSingle(txbInputC.Text) * (1000 ^ cbCUnit.SelectedIndex)))
 
                 Try
-                    lcr_if.SetSortValue(2, m_ref_value)
+                    If lcr_if.SetSortValue(2, m_ref_value) = False Then MsgBox("Cannot set sort value.")
                 Catch ex As Exception
                     MsgBox("Cannot set sort value.")
                 End Try
@@ -499,7 +499,7 @@ Partial Public Class frmLCR_DBG
             ' Each entry is prefixed with a local timestamp in yyyy/MM/dd HH:mm:ss format.
             My.Application.Log.WriteEntry(DateTime.Now.ToString("yyyy/MM/dd HH:mm:ss") & " " & msg)
         Catch ex As Exception
-            MyLog("Exception in MyLog:" & ex.Message)
+            System.Diagnostics.Debug.WriteLine("Exception in MyLog:" & ex.Message)
         End Try
     End Sub
 
@@ -628,13 +628,13 @@ Partial Public Class frmLCR_DBG
             ' On cancel the file name is empty and this check fails, so the cleared table stays.
             If File.Exists(fd.FileName) Then
                 currentProfileFileName = fd.FileName
-                Dim iStream As Stream = File.OpenRead(fd.FileName)
-                Dim loadedTable As New DataTable
-                ' ReadXml rebuilds the columns from the schema that btSaveProfile writes.
-                ' loadedTable then replaces m_mid_dataTable rather than filling it.
-                loadedTable.ReadXml(iStream)
-                m_mid_dataTable = loadedTable
-                iStream.Close()
+                Using iStream As Stream = File.OpenRead(fd.FileName)
+                    Dim loadedTable As New DataTable
+                    ' ReadXml rebuilds the columns from the schema that btSaveProfile writes.
+                    ' loadedTable then replaces m_mid_dataTable rather than filling it.
+                    loadedTable.ReadXml(iStream)
+                    m_mid_dataTable = loadedTable
+                End Using
                 dgvLCRZab.DataSource = m_mid_dataTable
                 ' Row 0 is selected only when the file produced rows. Otherwise the controls keep
                 ' their previous enabled state.
@@ -709,8 +709,9 @@ Partial Public Class frmLCR_DBG
             If m_mid_dataTable.TableName = "" Then
                 m_mid_dataTable.TableName = "Profile"
             End If
-            Dim serializer As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
-            serializer.Serialize(sStream, m_mid_dataTable)
+            ' The same XML with schema as btSaveProfile, which LoadCurrentProfile and
+            ' btClearTestResults_Click read back with ReadXml.
+            m_mid_dataTable.WriteXml(sStream, XmlWriteMode.WriteSchema)
             sStream.Close()
         Catch ex As Exception
             MyLog("Exception when saving current profile:" & ex.Message)

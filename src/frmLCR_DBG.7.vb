@@ -17,13 +17,15 @@ Partial Public Class frmLCR_DBG
         Try
             If System.IO.File.Exists("CurrentProfile.prf") Then
                 currentProfileFileName = "CurrentProfile.prf"
-                Dim _FileStream As New System.IO.FileStream("CurrentProfile.prf",
+                Using _FileStream As New System.IO.FileStream("CurrentProfile.prf",
                       System.IO.FileMode.Open, System.IO.FileAccess.Read,
                       System.IO.FileShare.Read)
 
-                Dim D_formatter As New Binary.BinaryFormatter
-                m_mid_dataTable = D_formatter.Deserialize(_FileStream)
-                _FileStream.Close()
+                    ' The XML that SaveCurrentProfile writes, schema included.
+                    Dim loadedTable As New DataTable
+                    loadedTable.ReadXml(_FileStream)
+                    m_mid_dataTable = loadedTable
+                End Using
 
                 dgvLCRZab.DataSource = m_mid_dataTable
 
@@ -263,11 +265,11 @@ Partial Public Class frmLCR_DBG
             If (filter(m_value)) Then
 
                 If m_ref_mode = "R" Then
-                    m_mid_dataTable.Rows(inx).SetField(2, m_r)
+                    m_mid_dataTable.Rows(inx).SetField(9, m_r)
                 ElseIf m_ref_mode = "L" Then
-                    m_mid_dataTable.Rows(inx).SetField(3, m_l)
+                    m_mid_dataTable.Rows(inx).SetField(10, m_l)
                 ElseIf m_ref_mode = "C" Then
-                    m_mid_dataTable.Rows(inx).SetField(4, m_c)
+                    m_mid_dataTable.Rows(inx).SetField(11, m_c)
                 End If
             End If
         Catch ex As Exception
@@ -584,7 +586,7 @@ Partial Public Class frmLCR_DBG
 
 
         Catch ex As Exception
-
+            MsgBox("Exception when creating profile:" & ex.Message)
         End Try
     End Sub
 

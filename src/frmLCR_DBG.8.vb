@@ -299,7 +299,7 @@ one:
 
 
         Catch ex As Exception
-
+            MsgBox("Exception when testing components:" & ex.Message)
         End Try
 
 

@@ -13,8 +13,8 @@ Partial Public Class frmLCR_DBG
     ''' </summary>
     Private Sub DrawScreen(ByRef picBox As PictureBox)
 
+        Dim g As Graphics = Nothing
         Try
-            Dim g As Graphics
             g = picBox.CreateGraphics
             Dim LCR_Frequency_str As String = Nothing
             Dim str As String
@@ -491,6 +491,10 @@ Partial Public Class frmLCR_DBG
             End If
 
         Catch ex As Exception
+        Finally
+            ' Every frame gets a new Graphics from the picture box; it is released here, also
+            ' after the early returns.
+            If g IsNot Nothing Then g.Dispose()
         End Try
     End Sub
 

@@ -60,6 +60,13 @@ Public Class InterfaceTests
         Dim contrast As UInteger
         meter.SYSInfo_GetDisplayContrast(contrast)
         Assert.Equal({5, 2, 2}, {meter.ReadSetupTestFrequency(), meter.ReadSetupTestVoltage(), CInt(contrast)})
+
+        ' A change is still sent on the next timer event after a check that changes nothing.
+        meter.MSMSetup_SetTestVoltage(1)
+        meter.VerifyMeasurementSetup()
+        Assert.True(meter.HandleTimerEvent())
+        Assert.True(meter.LCR_SyncWith_GUI())
+        Assert.Equal(1, meter.ReadSetupTestVoltage())
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

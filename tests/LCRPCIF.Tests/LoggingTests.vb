@@ -59,12 +59,13 @@ Public Class LoggingTests
             bench.Ticks(3)
             Assert.Equal(0, rows.Count)
             bench.Raise(bench.Form, "OnKeyDown", New KeyEventArgs(Keys.R))
-            Assert.Equal("Press R Key", rows.Cast(Of DataRow)().Single()("Mode"))
+            Assert.Equal("Auto", rows.Cast(Of DataRow)().Single()("Mode"))
             bench.Click(bench.Form.btStartLogging)
 
             bench.Click(bench.Form.btClear)
             bench.Click(bench.Form.btAutoSetLogging)
             Assert.Equal(0, bench.Form.cbLoggingMode.SelectedIndex)
+            bench.Form.cbFreq.SelectedIndex = 3
             bench.Click(bench.Form.btStartLogging)
             bench.WaitFor(Function() rows.Count >= 1)
             bench.Click(bench.Form.btHold)
@@ -74,6 +75,12 @@ Public Class LoggingTests
             Assert.Equal(held, rows.Count)
             bench.Click(bench.Form.btHold)
             bench.WaitFor(Function() rows.Count > held)
+
+            ' A click on the MultipleID tab, disabled while logging, leaves the run and its 1 kHz going.
+            bench.ShowTab(3)
+            Dim shown As Integer = rows.Count
+            bench.WaitFor(Function() rows.Count > shown)
+            Assert.Equal(3, bench.Form.cbFreq.SelectedIndex)
         End Using
     End Sub
 

@@ -77,6 +77,12 @@ Public Class MultipleIdTests
             Assert.Equal(4700.0F, rows(0)("R(Ω)"))
             Assert.Equal(12000.0, CDbl(rows(1)("L(uH)")), 1)
             Assert.StartsWith("To save test results press EXPORT", bench.Messages.Last())
+
+            ' A component without a reference ends the run with a message.
+            bench.Click(bench.Form.btClearTestResults)
+            Profile(bench).Rows(0)("Ref.R(Ω)") = DBNull.Value
+            bench.Click(bench.Form.Button2)
+            Assert.StartsWith("Exception when testing components:", bench.Messages.Last())
         End Using
     End Sub
 

@@ -33,7 +33,9 @@ Public Class PanelTests
             bench.Raise(bench.Form, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 500, 500, 0))
             unplug.Join()
             Assert.False(bench.Meter.isOpen)
-            bench.WaitFor(Function() CInt(bench.Meter.GetMeasurementStatus()) = 2)
+            ' The values read before the unplug are not given as this reading.
+            Assert.Equal(2, CInt(bench.Meter.GetMeasurementStatus()))
+            bench.WaitFor(Function() bench.Field(Of String)("GUI_Message") IsNot Nothing)
             Assert.Equal("DEVICE DISCONNECTED", bench.Field(Of String)("GUI_Message"))
 
             bench.Place("C 100e-9 0.5")
@@ -48,10 +50,19 @@ Public Class PanelTests
     <Fact>
     Public Sub ClosingTheWindowDisconnects()
         Dim meter As LCR_INTERFACE
-        Using bench As New Bench("R 100")
-            bench.WaitFor(Function() bench.Meter.isOpen)
-            meter = bench.Meter
-        End Using
+        ' With a log folder that cannot be made, as a file stands in its path, the program works on.
+        Dim log As Logging.FileLogTraceListener = Global.LCR_PC_IF.My.MyProject.Application.Log.DefaultFileLogWriter
+        Dim location As Logging.LogFileLocation = log.Location
+        log.Location = Logging.LogFileLocation.Custom
+        log.CustomLocation = Path.Combine(Path.GetTempFileName(), "log")
+        Try
+            Using bench As New Bench("R 100")
+                bench.WaitFor(Function() bench.Meter.isOpen AndAlso CInt(bench.Meter.GetMeasurementStatus()) = 0)
+                meter = bench.Meter
+            End Using
+        Finally
+            log.Location = location
+        End Try
         Assert.False(meter.isOpen)
         Assert.False(meter.LCR_SyncWith_GUI())
     End Sub
