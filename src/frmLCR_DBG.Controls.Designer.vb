@@ -65,4 +65,55 @@ Partial Class frmLCR_DBG
     Friend WithEvents tlySystem As TableLayoutPanel
     Friend WithEvents tlySystemSetup As TableLayoutPanel
     Friend WithEvents lbSystemSetup As Label
+    Friend WithEvents lbContrast As Label
+    Friend WithEvents btSystemAutoset As Button
+    Friend WithEvents tlyDeviceInfo As TableLayoutPanel
+    Friend WithEvents lbDeviceInfo As Label
+    Friend WithEvents lbSoftwareV As Label
+    Friend WithEvents lbHardwareV As Label
+    Friend WithEvents tlySelfCalibration As TableLayoutPanel
+    Friend WithEvents lbSelfCalibration As Label
+    Friend WithEvents cbTimeout As ComboBox
+    Friend WithEvents cbDisplayMode As ComboBox
+    Friend WithEvents cbContrast As ComboBox
+    Friend WithEvents cbSound As ComboBox
+    Friend WithEvents cbDataFilter As ComboBox
+    Friend WithEvents cbMIDmode As ComboBox
+    Friend WithEvents cbMeasurementType As ComboBox
+    Friend WithEvents cbCUnit As ComboBox
+    Friend WithEvents cbLUnit As ComboBox
+    Friend WithEvents cbRUnit As ComboBox
+    Friend WithEvents cbTolerance As ComboBox
+    Friend WithEvents cbPhaseAngle As ComboBox
+    Friend WithEvents cbContinuityThreshold As ComboBox
+    Friend WithEvents cbVoltage As ComboBox
+    Friend WithEvents cbFreq As ComboBox
+    Friend WithEvents cbPrimary As ComboBox
+    Friend WithEvents cbSecondary As ComboBox
+    Friend WithEvents tlyOthers As TableLayoutPanel
+    Friend WithEvents cbSpeed As ComboBox
+    Friend WithEvents lbMeasureSpeed As Label
+    Friend WithEvents btExport As Button
+    Friend WithEvents btClear As Button
+    Friend WithEvents btStartLogging As Button
+    Friend WithEvents lbCompDesignator As Label
+    Friend WithEvents txbCompDesignator As TextBox
+    Friend WithEvents cbLoggingMode As ComboBox
+    Friend WithEvents readTimer As Timer
+    Friend WithEvents lbCircuit As Label
+    Friend WithEvents cbCircuit As ComboBox
+    Friend WithEvents measureTimer As Timer
+    Friend WithEvents lbGUI As Label
+    Friend WithEvents lbGUIVersion As Label
+    Friend WithEvents lbInfo As Label
+    Friend WithEvents picConfig As PictureBox
+    Friend WithEvents btDisplayOnOff As System.Windows.Forms.Button
+    Friend WithEvents tlyMIConfig As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents lbMIMeasureSetup As System.Windows.Forms.Label
+    Friend WithEvents tylMIMeasureSetup As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents ButtonImportMIConfigs As Button
+    Friend WithEvents Label1 As Label
+    Friend WithEvents lbMITestFreq As Label
+    Friend WithEvents lbMIPrimary As Label
+    Friend WithEvents lbComponentDesignator As Label
 End Class
