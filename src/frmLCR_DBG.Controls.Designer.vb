@@ -4,7 +4,7 @@ Partial Class frmLCR_DBG
     Friend WithEvents TableLayoutPanelMainForm As TableLayoutPanel
     Friend WithEvents tabDataView As TabControl
     Friend WithEvents TabPageLCRZDataView As TabPage
-    Friend WithEvents LabelOpenCaliration As Label
+    Friend WithEvents LabelOpenCalibration As Label
     Friend WithEvents LabelTimeout As Label
     Friend WithEvents LabelSound As Label
     Friend WithEvents LabelDisplay As Label
@@ -110,9 +110,9 @@ Partial Class frmLCR_DBG
     Friend WithEvents btDisplayOnOff As System.Windows.Forms.Button
     Friend WithEvents tlyMIConfig As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents lbMIMeasureSetup As System.Windows.Forms.Label
-    Friend WithEvents tylMIMeasureSetup As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents tlyMIMeasureSetup As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents ButtonImportMIConfigs As Button
-    Friend WithEvents Label1 As Label
+    Friend WithEvents lbMITestVoltage As Label
     Friend WithEvents lbMITestFreq As Label
     Friend WithEvents lbMIPrimary As Label
     Friend WithEvents lbComponentDesignator As Label

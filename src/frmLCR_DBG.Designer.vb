@@ -9,7 +9,7 @@ Partial Class frmLCR_DBG
         Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmLCR_DBG))
         Me.btOpenCalibration = New System.Windows.Forms.Button()
-        Me.LabelOpenCaliration = New System.Windows.Forms.Label()
+        Me.LabelOpenCalibration = New System.Windows.Forms.Label()
         Me.LabelShortCalibration = New System.Windows.Forms.Label()
         Me.btShortCalibration = New System.Windows.Forms.Button()
         Me.LabelTimeout = New System.Windows.Forms.Label()
@@ -23,7 +23,7 @@ Partial Class frmLCR_DBG
         Me.TabPageLCRZDataView = New System.Windows.Forms.TabPage()
         Me.TableLayoutPanelLCRZDataView = New System.Windows.Forms.TableLayoutPanel()
         Me.picConfig = New System.Windows.Forms.PictureBox()
-        Me.dgvLCRZab = New System.Windows.Forms.DataGridView()
+        Me.dgvLCRZ = New System.Windows.Forms.DataGridView()
         Me.TabControlSettings = New System.Windows.Forms.TabControl()
         Me.tabPageLogging = New System.Windows.Forms.TabPage()
         Me.tlyLogging = New System.Windows.Forms.TableLayoutPanel()
@@ -119,7 +119,7 @@ Partial Class frmLCR_DBG
         Me.tabPageMultipleID = New System.Windows.Forms.TabPage()
         Me.tlyMIConfig = New System.Windows.Forms.TableLayoutPanel()
         Me.lbMIMeasureSetup = New System.Windows.Forms.Label()
-        Me.tylMIMeasureSetup = New System.Windows.Forms.TableLayoutPanel()
+        Me.tlyMIMeasureSetup = New System.Windows.Forms.TableLayoutPanel()
         Me.btAddComponent = New System.Windows.Forms.Button()
         Me.btDeleteItem = New System.Windows.Forms.Button()
         Me.btSaveProfile = New System.Windows.Forms.Button()
@@ -128,7 +128,7 @@ Partial Class frmLCR_DBG
         Me.cbMITolerance = New System.Windows.Forms.ComboBox()
         Me.ButtonImportMIConfigs = New System.Windows.Forms.Button()
         Me.lbMIInputNewR = New System.Windows.Forms.Label()
-        Me.Label1 = New System.Windows.Forms.Label()
+        Me.lbMITestVoltage = New System.Windows.Forms.Label()
         Me.lbMITestFreq = New System.Windows.Forms.Label()
         Me.cbMITestVoltage = New System.Windows.Forms.ComboBox()
         Me.cbMIFreq = New System.Windows.Forms.ComboBox()
@@ -146,12 +146,12 @@ Partial Class frmLCR_DBG
         Me.txbMIInputC = New System.Windows.Forms.TextBox()
         Me.txbMIInputL = New System.Windows.Forms.TextBox()
         Me.cbMILUnit = New System.Windows.Forms.ComboBox()
-        Me.Button2 = New System.Windows.Forms.Button()
+        Me.btTestAllComps = New System.Windows.Forms.Button()
         Me.btTestSelectedComp = New System.Windows.Forms.Button()
-        Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
+        Me.tlyMITestResults = New System.Windows.Forms.TableLayoutPanel()
         Me.btClearTestResults = New System.Windows.Forms.Button()
-        Me.btNewItem = New System.Windows.Forms.Button()
-        Me.Button1 = New System.Windows.Forms.Button()
+        Me.btExportTestResults = New System.Windows.Forms.Button()
+        Me.btStopTest = New System.Windows.Forms.Button()
         Me.readTimer = New System.Windows.Forms.Timer(Me.components)
         Me.measureTimer = New System.Windows.Forms.Timer(Me.components)
         CType(Me.nudLoggingInterval, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -161,7 +161,7 @@ Partial Class frmLCR_DBG
         Me.TabPageLCRZDataView.SuspendLayout()
         Me.TableLayoutPanelLCRZDataView.SuspendLayout()
         CType(Me.picConfig, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.dgvLCRZab, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dgvLCRZ, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.TabControlSettings.SuspendLayout()
         Me.tabPageLogging.SuspendLayout()
         Me.tlyLogging.SuspendLayout()
@@ -179,8 +179,8 @@ Partial Class frmLCR_DBG
         Me.tlyOthers.SuspendLayout()
         Me.tabPageMultipleID.SuspendLayout()
         Me.tlyMIConfig.SuspendLayout()
-        Me.tylMIMeasureSetup.SuspendLayout()
-        Me.TableLayoutPanel1.SuspendLayout()
+        Me.tlyMIMeasureSetup.SuspendLayout()
+        Me.tlyMITestResults.SuspendLayout()
         Me.SuspendLayout()
         '
         'btOpenCalibration
@@ -196,18 +196,18 @@ Partial Class frmLCR_DBG
         Me.btOpenCalibration.Text = "Start"
         Me.btOpenCalibration.UseVisualStyleBackColor = True
         '
-        'LabelOpenCaliration
+        'LabelOpenCalibration
         '
-        Me.LabelOpenCaliration.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.LabelOpenCalibration.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.LabelOpenCaliration.AutoSize = True
-        Me.LabelOpenCaliration.Font = New System.Drawing.Font("Microsoft Sans Serif", 10.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.LabelOpenCaliration.Location = New System.Drawing.Point(3, 26)
-        Me.LabelOpenCaliration.Name = "LabelOpenCaliration"
-        Me.LabelOpenCaliration.Size = New System.Drawing.Size(182, 25)
-        Me.LabelOpenCaliration.TabIndex = 1
-        Me.LabelOpenCaliration.Text = "Open Caliration"
+        Me.LabelOpenCalibration.AutoSize = True
+        Me.LabelOpenCalibration.Font = New System.Drawing.Font("Microsoft Sans Serif", 10.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.LabelOpenCalibration.Location = New System.Drawing.Point(3, 26)
+        Me.LabelOpenCalibration.Name = "LabelOpenCalibration"
+        Me.LabelOpenCalibration.Size = New System.Drawing.Size(182, 25)
+        Me.LabelOpenCalibration.TabIndex = 1
+        Me.LabelOpenCalibration.Text = "Open Caliration"
         '
         'LabelShortCalibration
         '
@@ -367,7 +367,7 @@ Partial Class frmLCR_DBG
         Me.TableLayoutPanelLCRZDataView.ColumnCount = 1
         Me.TableLayoutPanelLCRZDataView.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
         Me.TableLayoutPanelLCRZDataView.Controls.Add(Me.picConfig, 0, 1)
-        Me.TableLayoutPanelLCRZDataView.Controls.Add(Me.dgvLCRZab, 0, 0)
+        Me.TableLayoutPanelLCRZDataView.Controls.Add(Me.dgvLCRZ, 0, 0)
         Me.TableLayoutPanelLCRZDataView.Location = New System.Drawing.Point(3, 3)
         Me.TableLayoutPanelLCRZDataView.Margin = New System.Windows.Forms.Padding(0)
         Me.TableLayoutPanelLCRZDataView.Name = "TableLayoutPanelLCRZDataView"
@@ -389,20 +389,20 @@ Partial Class frmLCR_DBG
         Me.picConfig.TabIndex = 13
         Me.picConfig.TabStop = False
         '
-        'dgvLCRZab
+        'dgvLCRZ
         '
-        Me.dgvLCRZab.AllowUserToAddRows = False
-        Me.dgvLCRZab.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.dgvLCRZ.AllowUserToAddRows = False
+        Me.dgvLCRZ.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.dgvLCRZab.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.AllCells
-        Me.dgvLCRZab.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.dgvLCRZab.EditMode = System.Windows.Forms.DataGridViewEditMode.EditProgrammatically
-        Me.dgvLCRZab.Location = New System.Drawing.Point(4, 4)
-        Me.dgvLCRZab.Name = "dgvLCRZab"
-        Me.dgvLCRZab.RowHeadersVisible = False
-        Me.dgvLCRZab.Size = New System.Drawing.Size(602, 397)
-        Me.dgvLCRZab.TabIndex = 14
+        Me.dgvLCRZ.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.AllCells
+        Me.dgvLCRZ.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.dgvLCRZ.EditMode = System.Windows.Forms.DataGridViewEditMode.EditProgrammatically
+        Me.dgvLCRZ.Location = New System.Drawing.Point(4, 4)
+        Me.dgvLCRZ.Name = "dgvLCRZ"
+        Me.dgvLCRZ.RowHeadersVisible = False
+        Me.dgvLCRZ.Size = New System.Drawing.Size(602, 397)
+        Me.dgvLCRZ.TabIndex = 14
         '
         'TabControlSettings
         '
@@ -1710,7 +1710,7 @@ Partial Class frmLCR_DBG
         Me.tlySelfCalibration.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 40.3183!))
         Me.tlySelfCalibration.Controls.Add(Me.lbSelfCalibration, 0, 0)
         Me.tlySelfCalibration.Controls.Add(Me.LabelShortCalibration, 0, 2)
-        Me.tlySelfCalibration.Controls.Add(Me.LabelOpenCaliration, 0, 1)
+        Me.tlySelfCalibration.Controls.Add(Me.LabelOpenCalibration, 0, 1)
         Me.tlySelfCalibration.Controls.Add(Me.btOpenCalibration, 2, 1)
         Me.tlySelfCalibration.Controls.Add(Me.btShortCalibration, 2, 2)
         Me.tlySelfCalibration.Location = New System.Drawing.Point(3, 280)
@@ -1816,10 +1816,10 @@ Partial Class frmLCR_DBG
         Me.tlyMIConfig.ColumnCount = 1
         Me.tlyMIConfig.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
         Me.tlyMIConfig.Controls.Add(Me.lbMIMeasureSetup, 0, 0)
-        Me.tlyMIConfig.Controls.Add(Me.tylMIMeasureSetup, 0, 1)
-        Me.tlyMIConfig.Controls.Add(Me.Button2, 0, 2)
+        Me.tlyMIConfig.Controls.Add(Me.tlyMIMeasureSetup, 0, 1)
+        Me.tlyMIConfig.Controls.Add(Me.btTestAllComps, 0, 2)
         Me.tlyMIConfig.Controls.Add(Me.btTestSelectedComp, 0, 3)
-        Me.tlyMIConfig.Controls.Add(Me.TableLayoutPanel1, 0, 4)
+        Me.tlyMIConfig.Controls.Add(Me.tlyMITestResults, 0, 4)
         Me.tlyMIConfig.Enabled = False
         Me.tlyMIConfig.Location = New System.Drawing.Point(0, 0)
         Me.tlyMIConfig.Margin = New System.Windows.Forms.Padding(0)
@@ -1846,58 +1846,58 @@ Partial Class frmLCR_DBG
         Me.lbMIMeasureSetup.TabIndex = 21
         Me.lbMIMeasureSetup.Text = "Multiple Identification  Setup"
         '
-        'tylMIMeasureSetup
+        'tlyMIMeasureSetup
         '
-        Me.tylMIMeasureSetup.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.tlyMIMeasureSetup.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.tylMIMeasureSetup.ColumnCount = 3
-        Me.tylMIMeasureSetup.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 33.33333!))
-        Me.tylMIMeasureSetup.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 33.33333!))
-        Me.tylMIMeasureSetup.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 33.33333!))
-        Me.tylMIMeasureSetup.Controls.Add(Me.btAddComponent, 0, 10)
-        Me.tylMIMeasureSetup.Controls.Add(Me.btDeleteItem, 2, 10)
-        Me.tylMIMeasureSetup.Controls.Add(Me.btSaveProfile, 2, 0)
-        Me.tylMIMeasureSetup.Controls.Add(Me.lbMITolerance, 0, 9)
-        Me.tylMIMeasureSetup.Controls.Add(Me.txbMIStatus, 2, 4)
-        Me.tylMIMeasureSetup.Controls.Add(Me.cbMITolerance, 1, 9)
-        Me.tylMIMeasureSetup.Controls.Add(Me.ButtonImportMIConfigs, 1, 0)
-        Me.tylMIMeasureSetup.Controls.Add(Me.lbMIInputNewR, 0, 6)
-        Me.tylMIMeasureSetup.Controls.Add(Me.Label1, 0, 5)
-        Me.tylMIMeasureSetup.Controls.Add(Me.lbMITestFreq, 0, 4)
-        Me.tylMIMeasureSetup.Controls.Add(Me.cbMITestVoltage, 1, 5)
-        Me.tylMIMeasureSetup.Controls.Add(Me.cbMIFreq, 1, 4)
-        Me.tylMIMeasureSetup.Controls.Add(Me.cbMIRUnit, 2, 6)
-        Me.tylMIMeasureSetup.Controls.Add(Me.btNewProfile, 0, 0)
-        Me.tylMIMeasureSetup.Controls.Add(Me.lbComponentDesignator, 0, 3)
-        Me.tylMIMeasureSetup.Controls.Add(Me.txbMIComponent, 1, 3)
-        Me.tylMIMeasureSetup.Controls.Add(Me.cbMIPrimary, 1, 2)
-        Me.tylMIMeasureSetup.Controls.Add(Me.lbMIPrimary, 0, 2)
-        Me.tylMIMeasureSetup.Controls.Add(Me.btMIPrevComp, 1, 10)
-        Me.tylMIMeasureSetup.Controls.Add(Me.txbMIInputR, 1, 6)
-        Me.tylMIMeasureSetup.Controls.Add(Me.lbMIInputNewC, 0, 7)
-        Me.tylMIMeasureSetup.Controls.Add(Me.lbMIInputNewL, 0, 8)
-        Me.tylMIMeasureSetup.Controls.Add(Me.cbMICUnit, 2, 7)
-        Me.tylMIMeasureSetup.Controls.Add(Me.txbMIInputC, 1, 7)
-        Me.tylMIMeasureSetup.Controls.Add(Me.txbMIInputL, 1, 8)
-        Me.tylMIMeasureSetup.Controls.Add(Me.cbMILUnit, 2, 8)
-        Me.tylMIMeasureSetup.Location = New System.Drawing.Point(3, 34)
-        Me.tylMIMeasureSetup.Name = "tylMIMeasureSetup"
-        Me.tylMIMeasureSetup.RowCount = 12
-        Me.tylMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 6.25!))
-        Me.tylMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 6.25!))
-        Me.tylMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 6.25!))
-        Me.tylMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 6.25!))
-        Me.tylMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 6.25!))
-        Me.tylMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 6.25!))
-        Me.tylMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 6.25!))
-        Me.tylMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 6.25!))
-        Me.tylMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 6.25!))
-        Me.tylMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 6.25!))
-        Me.tylMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 6.25!))
-        Me.tylMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 20.0!))
-        Me.tylMIMeasureSetup.Size = New System.Drawing.Size(380, 364)
-        Me.tylMIMeasureSetup.TabIndex = 23
+        Me.tlyMIMeasureSetup.ColumnCount = 3
+        Me.tlyMIMeasureSetup.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 33.33333!))
+        Me.tlyMIMeasureSetup.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 33.33333!))
+        Me.tlyMIMeasureSetup.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 33.33333!))
+        Me.tlyMIMeasureSetup.Controls.Add(Me.btAddComponent, 0, 10)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.btDeleteItem, 2, 10)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.btSaveProfile, 2, 0)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.lbMITolerance, 0, 9)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.txbMIStatus, 2, 4)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.cbMITolerance, 1, 9)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.ButtonImportMIConfigs, 1, 0)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.lbMIInputNewR, 0, 6)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.lbMITestVoltage, 0, 5)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.lbMITestFreq, 0, 4)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.cbMITestVoltage, 1, 5)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.cbMIFreq, 1, 4)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.cbMIRUnit, 2, 6)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.btNewProfile, 0, 0)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.lbComponentDesignator, 0, 3)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.txbMIComponent, 1, 3)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.cbMIPrimary, 1, 2)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.lbMIPrimary, 0, 2)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.btMIPrevComp, 1, 10)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.txbMIInputR, 1, 6)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.lbMIInputNewC, 0, 7)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.lbMIInputNewL, 0, 8)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.cbMICUnit, 2, 7)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.txbMIInputC, 1, 7)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.txbMIInputL, 1, 8)
+        Me.tlyMIMeasureSetup.Controls.Add(Me.cbMILUnit, 2, 8)
+        Me.tlyMIMeasureSetup.Location = New System.Drawing.Point(3, 34)
+        Me.tlyMIMeasureSetup.Name = "tlyMIMeasureSetup"
+        Me.tlyMIMeasureSetup.RowCount = 12
+        Me.tlyMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 6.25!))
+        Me.tlyMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 6.25!))
+        Me.tlyMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 6.25!))
+        Me.tlyMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 6.25!))
+        Me.tlyMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 6.25!))
+        Me.tlyMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 6.25!))
+        Me.tlyMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 6.25!))
+        Me.tlyMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 6.25!))
+        Me.tlyMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 6.25!))
+        Me.tlyMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 6.25!))
+        Me.tlyMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 6.25!))
+        Me.tlyMIMeasureSetup.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 20.0!))
+        Me.tlyMIMeasureSetup.Size = New System.Drawing.Size(380, 364)
+        Me.tlyMIMeasureSetup.TabIndex = 23
         '
         'btAddComponent
         '
@@ -2003,18 +2003,18 @@ Partial Class frmLCR_DBG
         Me.lbMIInputNewR.Text = "Input Ref. R Value"
         Me.lbMIInputNewR.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
-        'Label1
+        'lbMITestVoltage
         '
-        Me.Label1.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.lbMITestVoltage.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Label1.AutoSize = True
-        Me.Label1.Location = New System.Drawing.Point(3, 155)
-        Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(120, 31)
-        Me.Label1.TabIndex = 42
-        Me.Label1.Text = "Test Voltage"
-        Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.lbMITestVoltage.AutoSize = True
+        Me.lbMITestVoltage.Location = New System.Drawing.Point(3, 155)
+        Me.lbMITestVoltage.Name = "lbMITestVoltage"
+        Me.lbMITestVoltage.Size = New System.Drawing.Size(120, 31)
+        Me.lbMITestVoltage.TabIndex = 42
+        Me.lbMITestVoltage.Text = "Test Voltage"
+        Me.lbMITestVoltage.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'lbMITestFreq
         '
@@ -2237,18 +2237,18 @@ Partial Class frmLCR_DBG
         Me.cbMILUnit.Size = New System.Drawing.Size(122, 24)
         Me.cbMILUnit.TabIndex = 37
         '
-        'Button2
+        'btTestAllComps
         '
-        Me.Button2.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.btTestAllComps.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Button2.Location = New System.Drawing.Point(0, 401)
-        Me.Button2.Margin = New System.Windows.Forms.Padding(0)
-        Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(386, 66)
-        Me.Button2.TabIndex = 43
-        Me.Button2.Text = "Test All Components"
-        Me.Button2.UseVisualStyleBackColor = True
+        Me.btTestAllComps.Location = New System.Drawing.Point(0, 401)
+        Me.btTestAllComps.Margin = New System.Windows.Forms.Padding(0)
+        Me.btTestAllComps.Name = "btTestAllComps"
+        Me.btTestAllComps.Size = New System.Drawing.Size(386, 66)
+        Me.btTestAllComps.TabIndex = 43
+        Me.btTestAllComps.Text = "Test All Components"
+        Me.btTestAllComps.UseVisualStyleBackColor = True
         '
         'btTestSelectedComp
         '
@@ -2263,24 +2263,24 @@ Partial Class frmLCR_DBG
         Me.btTestSelectedComp.Text = "Test Selected Component"
         Me.btTestSelectedComp.UseVisualStyleBackColor = True
         '
-        'TableLayoutPanel1
+        'tlyMITestResults
         '
-        Me.TableLayoutPanel1.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.tlyMITestResults.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.TableLayoutPanel1.ColumnCount = 3
-        Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 33.33333!))
-        Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 33.33333!))
-        Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 33.33333!))
-        Me.TableLayoutPanel1.Controls.Add(Me.btClearTestResults, 1, 0)
-        Me.TableLayoutPanel1.Controls.Add(Me.btNewItem, 2, 0)
-        Me.TableLayoutPanel1.Controls.Add(Me.Button1, 0, 0)
-        Me.TableLayoutPanel1.Location = New System.Drawing.Point(3, 508)
-        Me.TableLayoutPanel1.Name = "TableLayoutPanel1"
-        Me.TableLayoutPanel1.RowCount = 1
-        Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
-        Me.TableLayoutPanel1.Size = New System.Drawing.Size(380, 35)
-        Me.TableLayoutPanel1.TabIndex = 48
+        Me.tlyMITestResults.ColumnCount = 3
+        Me.tlyMITestResults.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 33.33333!))
+        Me.tlyMITestResults.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 33.33333!))
+        Me.tlyMITestResults.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 33.33333!))
+        Me.tlyMITestResults.Controls.Add(Me.btClearTestResults, 1, 0)
+        Me.tlyMITestResults.Controls.Add(Me.btExportTestResults, 2, 0)
+        Me.tlyMITestResults.Controls.Add(Me.btStopTest, 0, 0)
+        Me.tlyMITestResults.Location = New System.Drawing.Point(3, 508)
+        Me.tlyMITestResults.Name = "tlyMITestResults"
+        Me.tlyMITestResults.RowCount = 1
+        Me.tlyMITestResults.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        Me.tlyMITestResults.Size = New System.Drawing.Size(380, 35)
+        Me.tlyMITestResults.TabIndex = 48
         '
         'btClearTestResults
         '
@@ -2295,31 +2295,31 @@ Partial Class frmLCR_DBG
         Me.btClearTestResults.Text = "Clear"
         Me.btClearTestResults.UseVisualStyleBackColor = True
         '
-        'btNewItem
+        'btExportTestResults
         '
-        Me.btNewItem.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.btExportTestResults.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.btNewItem.Location = New System.Drawing.Point(252, 0)
-        Me.btNewItem.Margin = New System.Windows.Forms.Padding(0)
-        Me.btNewItem.Name = "btNewItem"
-        Me.btNewItem.Size = New System.Drawing.Size(128, 35)
-        Me.btNewItem.TabIndex = 0
-        Me.btNewItem.Text = "Export"
-        Me.btNewItem.UseVisualStyleBackColor = True
+        Me.btExportTestResults.Location = New System.Drawing.Point(252, 0)
+        Me.btExportTestResults.Margin = New System.Windows.Forms.Padding(0)
+        Me.btExportTestResults.Name = "btExportTestResults"
+        Me.btExportTestResults.Size = New System.Drawing.Size(128, 35)
+        Me.btExportTestResults.TabIndex = 0
+        Me.btExportTestResults.Text = "Export"
+        Me.btExportTestResults.UseVisualStyleBackColor = True
         '
-        'Button1
+        'btStopTest
         '
-        Me.Button1.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.btStopTest.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Button1.Location = New System.Drawing.Point(0, 0)
-        Me.Button1.Margin = New System.Windows.Forms.Padding(0)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(126, 35)
-        Me.Button1.TabIndex = 46
-        Me.Button1.Text = "Stop"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.btStopTest.Location = New System.Drawing.Point(0, 0)
+        Me.btStopTest.Margin = New System.Windows.Forms.Padding(0)
+        Me.btStopTest.Name = "btStopTest"
+        Me.btStopTest.Size = New System.Drawing.Size(126, 35)
+        Me.btStopTest.TabIndex = 46
+        Me.btStopTest.Text = "Stop"
+        Me.btStopTest.UseVisualStyleBackColor = True
         '
         'readTimer
         '
@@ -2352,7 +2352,7 @@ Partial Class frmLCR_DBG
         Me.TabPageLCRZDataView.ResumeLayout(False)
         Me.TableLayoutPanelLCRZDataView.ResumeLayout(False)
         CType(Me.picConfig, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.dgvLCRZab, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dgvLCRZ, System.ComponentModel.ISupportInitialize).EndInit()
         Me.TabControlSettings.ResumeLayout(False)
         Me.tabPageLogging.ResumeLayout(False)
         Me.tlyLogging.ResumeLayout(False)
@@ -2379,9 +2379,9 @@ Partial Class frmLCR_DBG
         Me.tabPageMultipleID.ResumeLayout(False)
         Me.tlyMIConfig.ResumeLayout(False)
         Me.tlyMIConfig.PerformLayout()
-        Me.tylMIMeasureSetup.ResumeLayout(False)
-        Me.tylMIMeasureSetup.PerformLayout()
-        Me.TableLayoutPanel1.ResumeLayout(False)
+        Me.tlyMIMeasureSetup.ResumeLayout(False)
+        Me.tlyMIMeasureSetup.PerformLayout()
+        Me.tlyMITestResults.ResumeLayout(False)
         Me.ResumeLayout(False)
 
     End Sub

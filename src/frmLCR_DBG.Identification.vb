@@ -60,7 +60,7 @@ Partial Public Class frmLCR_DBG
 
                     If testAllFlag = True Then
 
-                        If mIcomponentIndex > dgvLCRZab.Rows.Count - 1 Then
+                        If mIcomponentIndex > dgvLCRZ.Rows.Count - 1 Then
 
                             GUI_Message = "Test Completed "
                             GUI_Message_p = ""
@@ -82,9 +82,9 @@ Partial Public Class frmLCR_DBG
                     ' Row 0 has no previous row to deselect.
                     If mIcomponentIndex <> 0 Then
 
-                        dgvLCRZab.Rows(mIcomponentIndex - 1).Selected = False
+                        dgvLCRZ.Rows(mIcomponentIndex - 1).Selected = False
                     End If
-                    dgvLCRZab.Rows(mIcomponentIndex).Selected = True
+                    dgvLCRZ.Rows(mIcomponentIndex).Selected = True
 
                     MIDataviewToSetup()
 
@@ -313,7 +313,7 @@ one:
 
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+    Private Sub btStopTest_Click(sender As Object, e As EventArgs) Handles btStopTest.Click
         ' Clearing the flag makes the measuring loops clear the selection and return, within about
         ' 100 ms while settling or 500 ms while waiting for removal.
         mcidTestFlag = False
@@ -322,11 +322,11 @@ one:
     End Sub
     Private Sub MI_ClearTableSelection()
 
-        If dgvLCRZab.Rows.Count <> 0 Then
+        If dgvLCRZ.Rows.Count <> 0 Then
             Dim i As Integer
-            For i = 0 To dgvLCRZab.Rows.Count - 1
+            For i = 0 To dgvLCRZ.Rows.Count - 1
 
-                dgvLCRZab.Rows(i).Selected = False
+                dgvLCRZ.Rows(i).Selected = False
             Next
         End If
 

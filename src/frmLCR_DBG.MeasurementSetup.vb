@@ -853,9 +853,9 @@ Partial Public Class frmLCR_DBG
             ' table. This runs before the STARTED check, so the grid also follows the selection
             ' during loading and autoset.
             If cbMeasurementType.SelectedIndex < 3 Then
-                dgvLCRZab.DataSource = m_log_dataTable
+                dgvLCRZ.DataSource = m_log_dataTable
             Else
-                dgvLCRZab.DataSource = m_sort_dataTable
+                dgvLCRZ.DataSource = m_sort_dataTable
             End If
 
             If Not STARTED Then

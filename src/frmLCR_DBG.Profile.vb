@@ -27,11 +27,11 @@ Partial Public Class frmLCR_DBG
                     m_mid_dataTable = loadedTable
                 End Using
 
-                dgvLCRZab.DataSource = m_mid_dataTable
+                dgvLCRZ.DataSource = m_mid_dataTable
 
-                If dgvLCRZab.Rows.Count > 0 Then
+                If dgvLCRZ.Rows.Count > 0 Then
                     mIcomponentIndex = 0
-                    dgvLCRZab.Rows(mIcomponentIndex).Selected = True
+                    dgvLCRZ.Rows(mIcomponentIndex).Selected = True
 
                     btSaveProfile.Enabled = True
                     cbMIPrimary.Enabled = True
@@ -44,11 +44,11 @@ Partial Public Class frmLCR_DBG
                     btAddComponent.Enabled = True
                     btMIPrevComp.Enabled = True
                     btDeleteItem.Enabled = True
-                    Button2.Enabled = True
+                    btTestAllComps.Enabled = True
                     btTestSelectedComp.Enabled = True
 
-                    Button1.Enabled = False
-                    btNewItem.Enabled = True
+                    btStopTest.Enabled = False
+                    btExportTestResults.Enabled = True
                     btClearTestResults.Enabled = True
                 End If
             End If
@@ -60,9 +60,9 @@ Partial Public Class frmLCR_DBG
     Private Sub btDeleteItem_Click(sender As Object, e As EventArgs) Handles btDeleteItem.Click
         GUI_PassValue = ""
 
-        If mIcomponentIndex > dgvLCRZab.Rows.Count - 1 Then
-            mIcomponentIndex = dgvLCRZab.Rows.Count - 1
-        ElseIf mIcomponentIndex > dgvLCRZab.Rows.Count - 1 And mIcomponentIndex > 0 Then
+        If mIcomponentIndex > dgvLCRZ.Rows.Count - 1 Then
+            mIcomponentIndex = dgvLCRZ.Rows.Count - 1
+        ElseIf mIcomponentIndex > dgvLCRZ.Rows.Count - 1 And mIcomponentIndex > 0 Then
             mIcomponentIndex -= 1
         End If
 
@@ -71,14 +71,14 @@ Partial Public Class frmLCR_DBG
 
             ' Deletes the bound row itself, as removing a bound grid row does on .NET; Mono's
             ' DataGridView would only drop the grid row and leave it in m_mid_dataTable.
-            CType(dgvLCRZab.Rows(mIcomponentIndex).DataBoundItem, DataRowView).Delete()
+            CType(dgvLCRZ.Rows(mIcomponentIndex).DataBoundItem, DataRowView).Delete()
 
 
             If mIcomponentIndex > 0 Then
                 mIcomponentIndex -= 1
             End If
 
-            If dgvLCRZab.Rows.Count = 0 Then
+            If dgvLCRZ.Rows.Count = 0 Then
                 mIcomponentIndex = -1
                 btSaveProfile.Enabled = False
                 cbMIPrimary.Enabled = False
@@ -91,14 +91,14 @@ Partial Public Class frmLCR_DBG
                 btAddComponent.Enabled = True
                 btMIPrevComp.Enabled = False
                 btDeleteItem.Enabled = False
-                Button2.Enabled = False
+                btTestAllComps.Enabled = False
                 btTestSelectedComp.Enabled = False
 
-                Button1.Enabled = True
-                btNewItem.Enabled = False
+                btStopTest.Enabled = True
+                btExportTestResults.Enabled = False
                 btClearTestResults.Enabled = False
 
-                Button1.Enabled = False
+                btStopTest.Enabled = False
 
                 txbMIComponent.Text = ""
                 txbMIInputR.Text = ""
@@ -111,7 +111,7 @@ Partial Public Class frmLCR_DBG
                 cbMITestVoltage.SelectedIndex = 0
                 cbMITolerance.SelectedIndex = 0
             Else
-                dgvLCRZab.Rows(mIcomponentIndex).Selected = True
+                dgvLCRZ.Rows(mIcomponentIndex).Selected = True
                 MIDataviewToSetup()
                 SaveCurrentProfile()
             End If
@@ -299,9 +299,9 @@ Partial Public Class frmLCR_DBG
             m_ref_value_diff = Nothing
 
             m_mid_dataTable.Rows.Add(DateTime.Now, ref_des, m_ref_value_R, m_ref_value_L, m_ref_value_C, m_ref_mode, m_ref_freq, m_ref_voltage, m_ref_tol, m_r, m_l, m_c, m_ref_value_diff, m_passed)
-            Dim row As Integer = dgvLCRZab.Rows.Count - 1
+            Dim row As Integer = dgvLCRZ.Rows.Count - 1
             If row >= 0 Then
-                dgvLCRZab.FirstDisplayedScrollingRowIndex = row
+                dgvLCRZ.FirstDisplayedScrollingRowIndex = row
             End If
         Catch ex As Exception
             MsgBox("XXX Exception when Mci" + ex.Message)
@@ -316,14 +316,14 @@ Partial Public Class frmLCR_DBG
                 GUI_PassValue = ""
 
                 mIcomponentIndex += 1
-                If mIcomponentIndex > dgvLCRZab.Rows.Count - 1 Then
+                If mIcomponentIndex > dgvLCRZ.Rows.Count - 1 Then
                     AddBlankComponent()
                 End If
 
                 If mIcomponentIndex > 0 Then
-                    dgvLCRZab.Rows(mIcomponentIndex - 1).Selected = False
+                    dgvLCRZ.Rows(mIcomponentIndex - 1).Selected = False
                 End If
-                dgvLCRZab.Rows(mIcomponentIndex).Selected = True
+                dgvLCRZ.Rows(mIcomponentIndex).Selected = True
 
                 btSaveProfile.Enabled = True
                 cbMIPrimary.Enabled = True
@@ -336,14 +336,14 @@ Partial Public Class frmLCR_DBG
                 btAddComponent.Enabled = True
                 btMIPrevComp.Enabled = True
                 btDeleteItem.Enabled = True
-                Button2.Enabled = True
+                btTestAllComps.Enabled = True
                 btTestSelectedComp.Enabled = True
 
-                Button1.Enabled = False
-                btNewItem.Enabled = True
+                btStopTest.Enabled = False
+                btExportTestResults.Enabled = True
                 btClearTestResults.Enabled = True
 
-                Button1.Enabled = False
+                btStopTest.Enabled = False
 
                 'Setup
                 MIDataviewToSetup()
@@ -358,7 +358,7 @@ Partial Public Class frmLCR_DBG
         Loop While done = True
     End Sub
 
-    Private Sub dgvLCRZ_RowEnter(sender As Object, e As DataGridViewCellEventArgs) Handles dgvLCRZab.RowEnter
+    Private Sub dgvLCRZ_RowEnter(sender As Object, e As DataGridViewCellEventArgs) Handles dgvLCRZ.RowEnter
     End Sub
 
     Private Sub AddBlankComponent()
@@ -378,7 +378,7 @@ Partial Public Class frmLCR_DBG
         ref_value = 0
         MID_ADD(txbMIComponent.Text, CStr(cbMIPrimary.SelectedItem), CStr(cbMIFreq.SelectedItem), CStr(cbMITolerance.SelectedItem), ref_value)
 
-        dgvLCRZab.DataSource = m_mid_dataTable
+        dgvLCRZ.DataSource = m_mid_dataTable
     End Sub
 
     Private Sub btMIPrevComp_Click(sender As Object, e As EventArgs) Handles btMIPrevComp.Click
@@ -387,9 +387,9 @@ Partial Public Class frmLCR_DBG
         GUI_PassValue = ""
         If mIcomponentIndex > 0 Then
             mIcomponentIndex -= 1
-            If dgvLCRZab.Rows.Count - 1 > mIcomponentIndex Then
-                dgvLCRZab.Rows(mIcomponentIndex + 1).Selected = False
-                dgvLCRZab.Rows(mIcomponentIndex).Selected = True
+            If dgvLCRZ.Rows.Count - 1 > mIcomponentIndex Then
+                dgvLCRZ.Rows(mIcomponentIndex + 1).Selected = False
+                dgvLCRZ.Rows(mIcomponentIndex).Selected = True
             End If
             MIDataviewToSetup()
         End If
@@ -401,7 +401,7 @@ Partial Public Class frmLCR_DBG
             m_ref_value = 0.0
             If doUpdateDataView = False Then Return
 
-            If dgvLCRZab.Rows.Count < 1 Then
+            If dgvLCRZ.Rows.Count < 1 Then
                 Return
             End If
             If mIcomponentIndex < 0 Then Return
@@ -427,7 +427,7 @@ Partial Public Class frmLCR_DBG
                 m_mid_dataTable.Rows(mIcomponentIndex).SetField(2, m_ref_value)
 
             End If
-            dgvLCRZab.DataSource = m_mid_dataTable
+            dgvLCRZ.DataSource = m_mid_dataTable
         Catch ex As Exception
             lcr_if.GUI_SyncWith_LCR()
         End Try
@@ -438,7 +438,7 @@ Partial Public Class frmLCR_DBG
         Dim mc As String
         Try
 
-            If dgvLCRZab.Rows.Count < 1 Then
+            If dgvLCRZ.Rows.Count < 1 Then
                 Return
             End If
             If mIcomponentIndex < 0 Then Return
@@ -561,7 +561,7 @@ Partial Public Class frmLCR_DBG
             GUI_PassValue = ""
             mIcomponentIndex = 0
             AddBlankComponent()
-            dgvLCRZab.Rows(mIcomponentIndex).Selected = True
+            dgvLCRZ.Rows(mIcomponentIndex).Selected = True
             MIDataviewToSetup()
 
             btSaveProfile.Enabled = True
@@ -575,14 +575,14 @@ Partial Public Class frmLCR_DBG
             btAddComponent.Enabled = True
             btMIPrevComp.Enabled = True
             btDeleteItem.Enabled = True
-            Button2.Enabled = True
+            btTestAllComps.Enabled = True
             btTestSelectedComp.Enabled = True
 
-            Button1.Enabled = False
-            btNewItem.Enabled = True
+            btStopTest.Enabled = False
+            btExportTestResults.Enabled = True
             btClearTestResults.Enabled = True
 
-            Button1.Enabled = False
+            btStopTest.Enabled = False
 
 
         Catch ex As Exception
@@ -656,7 +656,7 @@ Partial Public Class frmLCR_DBG
 
     End Sub
 
-    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+    Private Sub btTestAllComps_Click(sender As Object, e As EventArgs) Handles btTestAllComps.Click
         EnableTilmers(False)
         lcr_if.MSMSetup_SetMeasurementType(0)
         lcr_if.GUI_SyncWith_LCR()
@@ -665,7 +665,7 @@ Partial Public Class frmLCR_DBG
         EnableTilmers(True)
 
 
-        If dgvLCRZab.Rows.Count = 0 Then
+        If dgvLCRZ.Rows.Count = 0 Then
             MsgBox("Profile should have at least one component")
             Return
         End If
@@ -688,11 +688,11 @@ Partial Public Class frmLCR_DBG
         btAddComponent.Enabled = False
         btMIPrevComp.Enabled = False
         btDeleteItem.Enabled = False
-        Button2.Enabled = False
+        btTestAllComps.Enabled = False
         btTestSelectedComp.Enabled = False
 
-        Button1.Enabled = True
-        btNewItem.Enabled = False
+        btStopTest.Enabled = True
+        btExportTestResults.Enabled = False
         btClearTestResults.Enabled = False
 
         GUI_PassValue = ""
@@ -706,8 +706,8 @@ Partial Public Class frmLCR_DBG
         measureTimer.Enabled = True
         readTimer.Enabled = True
 
-        Button1.Enabled = False
-        btNewItem.Enabled = True
+        btStopTest.Enabled = False
+        btExportTestResults.Enabled = True
         btClearTestResults.Enabled = True
         TabControlSettings.TabPages(0).Enabled = True
         TabControlSettings.TabPages(1).Enabled = True

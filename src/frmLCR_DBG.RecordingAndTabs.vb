@@ -141,7 +141,7 @@ Partial Public Class frmLCR_DBG
     Private Sub btTestSelectedComp_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btTestSelectedComp.Click
 
 
-        If (dgvLCRZab.Rows.Count = 0) Then
+        If (dgvLCRZ.Rows.Count = 0) Then
             MsgBox("Profile should have at least one component")
             Exit Sub
         End If
@@ -162,8 +162,8 @@ Partial Public Class frmLCR_DBG
         measureTimer.Enabled = True
         readTimer.Enabled = True
 
-        Button1.Enabled = False
-        btNewItem.Enabled = True
+        btStopTest.Enabled = False
+        btExportTestResults.Enabled = True
         btClearTestResults.Enabled = True
         TabControlSettings.TabPages(0).Enabled = True
         TabControlSettings.TabPages(1).Enabled = True
@@ -209,12 +209,12 @@ Partial Public Class frmLCR_DBG
                     m_mid_dataTable = loadedTable
                 End Using
 
-                dgvLCRZab.DataSource = m_mid_dataTable
+                dgvLCRZ.DataSource = m_mid_dataTable
 
-                If (dgvLCRZab.Rows.Count > 0) Then
+                If (dgvLCRZ.Rows.Count > 0) Then
                     'enable button
                     mIcomponentIndex = 0
-                    dgvLCRZab.Rows(mIcomponentIndex).Selected = True
+                    dgvLCRZ.Rows(mIcomponentIndex).Selected = True
                     btSaveProfile.Enabled = True
                     cbMIPrimary.Enabled = True
                     txbMIComponent.Enabled = True
@@ -226,11 +226,11 @@ Partial Public Class frmLCR_DBG
                     btAddComponent.Enabled = True
                     btMIPrevComp.Enabled = True
                     btDeleteItem.Enabled = True
-                    Button2.Enabled = True
+                    btTestAllComps.Enabled = True
                     btTestSelectedComp.Enabled = True
-                    Button1.Enabled = False
-                    btNewItem.Enabled = True
-                    btNewItem.Enabled = False
+                    btStopTest.Enabled = False
+                    btExportTestResults.Enabled = True
+                    btExportTestResults.Enabled = False
                 End If
             End If
         Catch ex As Exception
@@ -278,15 +278,15 @@ Partial Public Class frmLCR_DBG
             btAddComponent.Enabled = False
             btMIPrevComp.Enabled = False
             btDeleteItem.Enabled = False
-            Button2.Enabled = False
+            btTestAllComps.Enabled = False
             btTestSelectedComp.Enabled = False
-            Button1.Enabled = False
-            btNewItem.Enabled = False
+            btStopTest.Enabled = False
+            btExportTestResults.Enabled = False
             btClearTestResults.Enabled = False
             TabControlSettings.TabPages(0).Enabled = True
             TabControlSettings.TabPages(1).Enabled = True
 
-            dgvLCRZab.DataSource = m_log_dataTable
+            dgvLCRZ.DataSource = m_log_dataTable
 
         End If
 

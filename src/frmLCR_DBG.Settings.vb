@@ -537,7 +537,7 @@ Partial Public Class frmLCR_DBG
             End If
 
 
-            dgvLCRZab.DataSource = m_mid_dataTable
+            dgvLCRZ.DataSource = m_mid_dataTable
         Catch ex As Exception
             MsgBox("Exception:" & ex.Message)
         End Try
@@ -547,7 +547,7 @@ Partial Public Class frmLCR_DBG
     ''' Exports m_mid_dataTable to an .xlsx workbook. An empty table stops here before any dialog is
     ''' shown.
     ''' </summary>
-    Private Sub btNewItem_Click(sender As Object, e As EventArgs) Handles btNewItem.Click
+    Private Sub btExportTestResults_Click(sender As Object, e As EventArgs) Handles btExportTestResults.Click
         GUI_Message_timer = 0
         GUI_ScreenBackgroundTout = 0
         Try
@@ -635,12 +635,12 @@ Partial Public Class frmLCR_DBG
                     loadedTable.ReadXml(iStream)
                     m_mid_dataTable = loadedTable
                 End Using
-                dgvLCRZab.DataSource = m_mid_dataTable
+                dgvLCRZ.DataSource = m_mid_dataTable
                 ' Row 0 is selected only when the file produced rows. Otherwise the controls keep
                 ' their previous enabled state.
-                If dgvLCRZab.Rows.Count > 0 Then
+                If dgvLCRZ.Rows.Count > 0 Then
                     mIcomponentIndex = 0
-                    dgvLCRZab.Rows(mIcomponentIndex).Selected = True
+                    dgvLCRZ.Rows(mIcomponentIndex).Selected = True
                     btSaveProfile.Enabled = True
                     cbMIPrimary.Enabled = True
                     txbMIComponent.Enabled = True
@@ -652,10 +652,10 @@ Partial Public Class frmLCR_DBG
                     btAddComponent.Enabled = True
                     btMIPrevComp.Enabled = True
                     btDeleteItem.Enabled = True
-                    Button2.Enabled = True
+                    btTestAllComps.Enabled = True
                     btTestSelectedComp.Enabled = True
-                    Button1.Enabled = False
-                    btNewItem.Enabled = True
+                    btStopTest.Enabled = False
+                    btExportTestResults.Enabled = True
                     btClearTestResults.Enabled = True
                     MIDataviewToSetup()
                 End If

@@ -22,7 +22,7 @@ Partial Public Class frmLCR_DBG
 
             ' Binding after the columns are defined lets the grid build its columns from the
             ' table.
-            dgvLCRZab.DataSource = m_log_dataTable
+            dgvLCRZ.DataSource = m_log_dataTable
             btSaveProfile.Enabled = False
             cbMIPrimary.Enabled = False
             txbMIComponent.Enabled = False
@@ -34,10 +34,10 @@ Partial Public Class frmLCR_DBG
             btAddComponent.Enabled = False
             btMIPrevComp.Enabled = False
             btDeleteItem.Enabled = False
-            Button2.Enabled = False
+            btTestAllComps.Enabled = False
             btTestSelectedComp.Enabled = False
-            Button1.Enabled = False
-            btNewItem.Enabled = False
+            btStopTest.Enabled = False
+            btExportTestResults.Enabled = False
             btClearTestResults.Enabled = False
             txbInputR.Enabled = False
             txbInputL.Enabled = False

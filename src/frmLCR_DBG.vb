@@ -15,7 +15,7 @@ Partial Public Class frmLCR_DBG
     Friend WithEvents cbMIFreq As ComboBox
     Friend WithEvents cbMIPrimary As ComboBox
     Friend WithEvents txbMIComponent As TextBox
-    Friend WithEvents btNewItem As Button
+    Friend WithEvents btExportTestResults As Button
     Friend WithEvents btAddComponent As Button
     Friend WithEvents cbMITolerance As ComboBox
     Friend WithEvents lbMITolerance As Label
@@ -28,8 +28,8 @@ Partial Public Class frmLCR_DBG
     Friend WithEvents btMIPrevComp As Button
     Friend WithEvents btNewProfile As Button
     Friend WithEvents btHold As Button
-    Friend WithEvents dgvLCRZab As DataGridView
-    Friend WithEvents Button1 As Button
+    Friend WithEvents dgvLCRZ As DataGridView
+    Friend WithEvents btStopTest As Button
     Friend WithEvents btStartStopRecording As Button
     Friend WithEvents btDeleteItem As Button
     Friend WithEvents btSaveProfile As Button
@@ -39,9 +39,9 @@ Partial Public Class frmLCR_DBG
     Friend WithEvents cbMILUnit As ComboBox
     Friend WithEvents btTestSelectedComp As Button
     Friend WithEvents lbDeviceModel As Label
-    Friend WithEvents TableLayoutPanel1 As TableLayoutPanel
+    Friend WithEvents tlyMITestResults As TableLayoutPanel
     Friend WithEvents btClearTestResults As Button
-    Friend WithEvents Button2 As Button
+    Friend WithEvents btTestAllComps As Button
 
     Private msm_setup_flags As UInteger
 

@@ -70,7 +70,7 @@ Public Class MultipleIdTests
     Public Sub TestsEveryComponentOfTheProfile()
         Using bench As New Bench("OPEN")
             CreateProfile(bench)
-            bench.Click(bench.Form.Button2)
+            bench.Click(bench.Form.btTestAllComps)
             Dim rows As DataRowCollection = Profile(bench).Rows
             Assert.Equal({"PASS", "FAIL"}, {rows(0)("Pass/Fail"), rows(1)("Pass/Fail")})
             Assert.Equal({"0.0000%", "20.0000%"}, {rows(0)("Diff(%)"), rows(1)("Diff(%)")})
@@ -81,7 +81,7 @@ Public Class MultipleIdTests
             ' A component without a reference ends the run with a message.
             bench.Click(bench.Form.btClearTestResults)
             Profile(bench).Rows(0)("Ref.R(Ω)") = DBNull.Value
-            bench.Click(bench.Form.Button2)
+            bench.Click(bench.Form.btTestAllComps)
             Assert.StartsWith("Exception when testing components:", bench.Messages.Last())
         End Using
     End Sub
@@ -102,13 +102,13 @@ Public Class MultipleIdTests
                                    Dim stopper As New System.Windows.Forms.Timer With {.Interval = 2000, .Enabled = True}
                                    AddHandler stopper.Tick, Sub(sender, e)
                                                                 stopper.Dispose()
-                                                                bench.Click(bench.Form.Button1)
+                                                                bench.Click(bench.Form.btStopTest)
                                                             End Sub
                                End If
                                Return Nothing
                            End Function
             Profile(bench).Rows(1)("Pass/Fail") = DBNull.Value
-            bench.Click(bench.Form.Button2)
+            bench.Click(bench.Form.btTestAllComps)
             Assert.Equal("STOP MI TEST", bench.Field(Of String)("GUI_Message"))
             Assert.Equal({"PASS", DBNull.Value}, {Profile(bench).Rows(0)("Pass/Fail"), Profile(bench).Rows(1)("Pass/Fail")})
         End Using
@@ -118,7 +118,7 @@ Public Class MultipleIdTests
     Public Sub ClearBringsBackTheProfileAsBeforeTheTest()
         Using bench As New Bench("OPEN")
             CreateProfile(bench)
-            bench.Click(bench.Form.Button2)
+            bench.Click(bench.Form.btTestAllComps)
             Assert.Equal("FAIL", Profile(bench).Rows(1)("Pass/Fail"))
             bench.Click(bench.Form.btClearTestResults)
             Dim rows As DataRowCollection = Profile(bench).Rows
@@ -132,9 +132,9 @@ Public Class MultipleIdTests
     Public Sub ExportsTheTestedProfile()
         Using bench As New Bench("OPEN")
             CreateProfile(bench)
-            bench.Click(bench.Form.Button2)
+            bench.Click(bench.Form.btTestAllComps)
             bench.FileName = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".xlsx")
-            bench.Click(bench.Form.btNewItem)
+            bench.Click(bench.Form.btExportTestResults)
             Using book As New ClosedXML.Excel.XLWorkbook(bench.FileName)
                 Dim sheet As ClosedXML.Excel.IXLWorksheet = book.Worksheet("TEST")
                 Assert.Equal("Pass/Fail", sheet.Cell(1, 14).GetString())
