@@ -76,7 +76,7 @@ Public Class ExcelConnection
             o = Nothing
         End Try
     End Sub
-    Public Sub exportToExsitingExcel(dtTemp As DataTable, filepath As String, workSheet As String) ' export to an existing excel
+    Public Sub exportToExistingExcel(dtTemp As DataTable, filepath As String, workSheet As String) ' export to an existing excel
         'Create COM Objects. Create a COM object for everything that is referenced
         Dim fileVert As String
         Dim excelApp As Microsoft.Office.Interop.Excel.Application

@@ -655,7 +655,7 @@ Partial Public Class frmLCR_DBG
         ' An update requested on one tick is applied on the next tick instead of reading.
         If LCR_UPDATE Then
 
-            UpdateSystenSettingLCR()
+            UpdateSystemSettingLCR()
 
             LCR_UPDATE = False
         Else
@@ -799,7 +799,7 @@ Partial Public Class frmLCR_DBG
                     excel_conn.exportToNewExcel(m_sort_dataTable, linkSFD.FileName, "SORT")
                 Else
                     excel_conn.exportToNewExcel(m_log_dataTable, linkSFD.FileName, "LOG")
-                    excel_conn.exportToExsitingExcel(m_sort_dataTable, linkSFD.FileName, "SORT")
+                    excel_conn.exportToExistingExcel(m_sort_dataTable, linkSFD.FileName, "SORT")
                 End If
 
             End If

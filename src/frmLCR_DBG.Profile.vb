@@ -546,12 +546,12 @@ Partial Public Class frmLCR_DBG
         Try
 
 
-            EnableTilmers(False)
+            EnableTimers(False)
             lcr_if.MSMSetup_SetMeasurementType(0)
             lcr_if.GUI_SyncWith_LCR()
             lcr_if.UpdateDisplayLCR()
             lcr_if.GUI_SyncWith_LCR()
-            EnableTilmers(True)
+            EnableTimers(True)
 
             GUI_PassValue = ""
 
@@ -657,12 +657,12 @@ Partial Public Class frmLCR_DBG
     End Sub
 
     Private Sub btTestAllComps_Click(sender As Object, e As EventArgs) Handles btTestAllComps.Click
-        EnableTilmers(False)
+        EnableTimers(False)
         lcr_if.MSMSetup_SetMeasurementType(0)
         lcr_if.GUI_SyncWith_LCR()
         lcr_if.UpdateDisplayLCR()
         lcr_if.GUI_SyncWith_LCR()
-        EnableTilmers(True)
+        EnableTimers(True)
 
 
         If dgvLCRZ.Rows.Count = 0 Then

@@ -171,7 +171,7 @@ Partial Public Class frmLCR_DBG
 
     End Sub
 
-    Private Sub EnableTilmers(ByVal enable As Boolean)
+    Private Sub EnableTimers(ByVal enable As Boolean)
         If (enable = False) Then
             mT = measureTimer.Enabled
             rT = readTimer.Enabled

@@ -292,14 +292,14 @@ Partial Public Class frmLCR_DBG
         MyLog("TODO:btSaveNewValue_Click() Handles btSaveNewValue.Click")
 
     End Sub
-    Private Function UpdateSystenSettingLCR() As Object
+    Private Function UpdateSystemSettingLCR() As Object
         ' Returns True only if the first sync, the display update and the second sync all succeed.
         ' UpdateDisplayLCR returning 1 counts as a failure.
-        UpdateSystenSettingLCR = False
+        UpdateSystemSettingLCR = False
         If lcr_if.GUI_SyncWith_LCR() Then
             If lcr_if.UpdateDisplayLCR() <> 1 Then
                 If lcr_if.GUI_SyncWith_LCR Then
-                    UpdateSystenSettingLCR = True
+                    UpdateSystemSettingLCR = True
                 End If
             End If
         End If
@@ -596,12 +596,12 @@ Partial Public Class frmLCR_DBG
         GUI_PassValue = ""
         ' Timers are stopped while the measurement type is set to 0 and the form and meter are
         ' resynced. They are restarted before the file dialog opens.
-        EnableTilmers(False)
+        EnableTimers(False)
         lcr_if.MSMSetup_SetMeasurementType(0)
         lcr_if.GUI_SyncWith_LCR()
         lcr_if.UpdateDisplayLCR()
         lcr_if.GUI_SyncWith_LCR()
-        EnableTilmers(True)
+        EnableTimers(True)
         GUI_PassValue = ""
         ' The table and the component index are reset before the dialog, so a cancelled import
         ' leaves an empty profile.
