@@ -6,25 +6,24 @@
 Public Enum LCR_PARAM_TYPE
     PT_Z = 0
     PT_ESR = 1
-    PT_Rp = 2
+    PT_DCR = 2
     PT_DIODE = 3
-    PT_SWITCH = 4
+    PT_SORTING = 4
     PT_RESISTOR = 4
     PT_RECORD = 5
     PT_CAPACITOR = 5
     PT_CONTINUITY = 6
 End Enum
 
-' The frequency field's codes in cbFreq's order: 0 Auto (at 1 kHz), 1 100 Hz, 2 120 Hz, 3 1 kHz,
-' 4 10 kHz, 5 100 kHz, as TEST_FREQU in LCR_INTERFACE reads them. DrawScreen labels the codes so;
-' the member names do not give the frequencies.
+' The frequency field's codes in cbFreq's order: Auto measures at 1 kHz, as TEST_FREQU in
+' LCR_INTERFACE reads them.
 Public Enum LCR_TEST_FREQ
-    TF_100HZ = 0
-    TF_120HZ = 1
-    TF_1KHZ = 2
-    TF_10KHZ = 3
-    TF_100KHZ = 4
-    TF_1MHZ = 5
+    TF_AUTO = 0
+    TF_100HZ = 1
+    TF_120HZ = 2
+    TF_1KHZ = 3
+    TF_10KHZ = 4
+    TF_100KHZ = 5
 End Enum
 
 Public Enum LCR_CIRCUIT_TYPE

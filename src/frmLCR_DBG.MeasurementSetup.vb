@@ -209,7 +209,7 @@ Partial Public Class frmLCR_DBG
             autosetMeasureConfigs()
 
             cbMeasurementType.Enabled = True
-            ' Tab 3 is disabled by shorts, opens, VRMS and timer mode. In this file only this
+            ' Tab 3 is disabled by ESR, DCR, Diode and Continuity. In this file only this
             ' handler enables it again.
             TabControlSettings.TabPages(3).Enabled = True
         End If
@@ -503,7 +503,7 @@ Partial Public Class frmLCR_DBG
 
         ElseIf cbMeasurementType.SelectedIndex = 1 Then
 
-            'SMT SHORTS
+            'ESR
             btStartLogging.Enabled = True
             TabControlSettings.TabPages(3).Enabled = False
 
@@ -518,7 +518,7 @@ Partial Public Class frmLCR_DBG
 
         ElseIf cbMeasurementType.SelectedIndex = 2 Then
 
-            'SMT OPENS
+            'DCR
             btStartLogging.Enabled = True
             TabControlSettings.TabPages(3).Enabled = False
 
@@ -533,7 +533,7 @@ Partial Public Class frmLCR_DBG
 
         ElseIf cbMeasurementType.SelectedIndex = 3 Then
 
-            '" VRMS "
+            '"Diode"
             btStartLogging.Enabled = False
             TabControlSettings.TabPages(3).Enabled = False
 
@@ -548,7 +548,7 @@ Partial Public Class frmLCR_DBG
 
         ElseIf cbMeasurementType.SelectedIndex = 6 Then
 
-            '" timermode "
+            '"Continuity"
             btStartLogging.Enabled = True
             TabControlSettings.TabPages(3).Enabled = False
             ' Call API
@@ -576,7 +576,7 @@ Partial Public Class frmLCR_DBG
             cbCircuit.Enabled = False
             tlySortSetup.Enabled = False
 
-            'timer mode
+            'continuity readings
             readTimer.Enabled = True
 
         ElseIf cbMeasurementType.SelectedIndex = 4 Then
@@ -849,7 +849,7 @@ Partial Public Class frmLCR_DBG
 
         Try
 
-            ' Indices 0–2 (log, shorts, opens) show the log table and the rest show the sort
+            ' Indices 0–2 (LCRZ, ESR, DCR) show the log table and the rest show the sort
             ' table. This runs before the STARTED check, so the grid also follows the selection
             ' during loading and autoset.
             If cbMeasurementType.SelectedIndex < 3 Then

@@ -83,7 +83,7 @@ Partial Public Class frmLCR_DBG
                 End If
             ElseIf lcr_if.ReadSetupMeasurementType = LCR_PARAM_TYPE.PT_ESR Then
                 Range = 1
-            ElseIf lcr_if.ReadSetupMeasurementType = LCR_PARAM_TYPE.PT_Rp Then
+            ElseIf lcr_if.ReadSetupMeasurementType = LCR_PARAM_TYPE.PT_DCR Then
                 Range = 1
             ElseIf lcr_if.ReadSetupMeasurementType = LCR_PARAM_TYPE.PT_CONTINUITY Then
                 Range = 1
@@ -176,7 +176,7 @@ Partial Public Class frmLCR_DBG
                         g.DrawString(ComponentValueToString(q12, 0, 4, True), New Font("Calibri", 18, System.Drawing.FontStyle.Regular), Brushes.LightYellow, New PointF(10, 68))
                     End If
 
-                ElseIf (lcr_if.ReadSetupMeasurementType = LCR_PARAM_TYPE.PT_SWITCH) Then
+                ElseIf (lcr_if.ReadSetupMeasurementType = LCR_PARAM_TYPE.PT_SORTING) Then
 
                     If m_passed = "PASS" Then
                         g.Clear(GUI_ScrBg_PASS)
@@ -258,10 +258,11 @@ Partial Public Class frmLCR_DBG
                 ' Diode mode draws no frequency header.
                 If Not lcr_if.ReadSetupMeasurementType = LCR_PARAM_TYPE.PT_DIODE Then
                     Select Case lcr_if.ReadSetupTestFrequency
-                        ' Only the 100 Hz setting is labelled AF, and every other frequency is
-                        ' labelled MF.
-                        Case LCR_TEST_FREQ.TF_100HZ
+                        ' Only Auto is labelled AF, and every frequency set by hand MF.
+                        Case LCR_TEST_FREQ.TF_AUTO
                             txt1 = "AF= "
+                        Case LCR_TEST_FREQ.TF_100HZ
+                            txt1 = "MF= "
                         Case LCR_TEST_FREQ.TF_120HZ
                             txt1 = "MF= "
                         Case LCR_TEST_FREQ.TF_1KHZ
@@ -269,8 +270,6 @@ Partial Public Class frmLCR_DBG
                         Case LCR_TEST_FREQ.TF_10KHZ
                             txt1 = "MF= "
                         Case LCR_TEST_FREQ.TF_100KHZ
-                            txt1 = "MF= "
-                        Case LCR_TEST_FREQ.TF_1MHZ
                             txt1 = "MF= "
                     End Select
                     g.DrawString(txt1, New Font("Calibri", 18, System.Drawing.FontStyle.Regular), Brushes.LightYellow, New PointF(10, 10))
@@ -295,7 +294,7 @@ Partial Public Class frmLCR_DBG
                     End If
                 ElseIf (lcr_if.ReadSetupMeasurementType = LCR_PARAM_TYPE.PT_ESR) Then
                     txt1 = "ESR"
-                ElseIf (lcr_if.ReadSetupMeasurementType = LCR_PARAM_TYPE.PT_Rp) Then
+                ElseIf (lcr_if.ReadSetupMeasurementType = LCR_PARAM_TYPE.PT_DCR) Then
                     txt1 = "DCR"
                     ' Forcing the unit after Range is computed keeps the S/P circuit marker below
                     ' from appearing, since that marker needs nH or pF.
@@ -358,17 +357,17 @@ Partial Public Class frmLCR_DBG
 
                 If Not (lcr_if.ReadSetupMeasurementType = LCR_PARAM_TYPE.PT_DIODE) Then
                     Select Case lcr_if.ReadSetupTestFrequency
-                        Case LCR_TEST_FREQ.TF_100HZ
+                        Case LCR_TEST_FREQ.TF_AUTO
                             LCR_Frequency_str = "AF= 1kHz"
-                        Case LCR_TEST_FREQ.TF_120HZ
+                        Case LCR_TEST_FREQ.TF_100HZ
                             LCR_Frequency_str = "MF= 100Hz"
-                        Case LCR_TEST_FREQ.TF_1KHZ
+                        Case LCR_TEST_FREQ.TF_120HZ
                             LCR_Frequency_str = "MF= 120Hz"
-                        Case LCR_TEST_FREQ.TF_10KHZ
+                        Case LCR_TEST_FREQ.TF_1KHZ
                             LCR_Frequency_str = "MF= 1kHz"
-                        Case LCR_TEST_FREQ.TF_100KHZ
+                        Case LCR_TEST_FREQ.TF_10KHZ
                             LCR_Frequency_str = "MF= 10kHz"
-                        Case LCR_TEST_FREQ.TF_1MHZ
+                        Case LCR_TEST_FREQ.TF_100KHZ
                             LCR_Frequency_str = "MF= 100kHz"
                     End Select
                     g.DrawString(LCR_Frequency_str, New Font("Calibri", 18, System.Drawing.FontStyle.Regular), Brushes.LightYellow, New PointF(10, 10))
@@ -391,7 +390,7 @@ Partial Public Class frmLCR_DBG
 
                 ElseIf (lcr_if.ReadSetupMeasurementType = LCR_PARAM_TYPE.PT_ESR) Then
                     txt1 = "ESR"
-                ElseIf (lcr_if.ReadSetupMeasurementType = LCR_PARAM_TYPE.PT_Rp) Then
+                ElseIf (lcr_if.ReadSetupMeasurementType = LCR_PARAM_TYPE.PT_DCR) Then
                     txt1 = "DCR"
                 End If
 
@@ -401,7 +400,7 @@ Partial Public Class frmLCR_DBG
                     g.DrawString(str, New Font("Calibri", 28, System.Drawing.FontStyle.Regular), Brushes.LightYellow, New PointF(74, 30))
                 End If
 
-                If lcr_if.ReadSetupMeasurementType = LCR_PARAM_TYPE.PT_SWITCH Then
+                If lcr_if.ReadSetupMeasurementType = LCR_PARAM_TYPE.PT_SORTING Then
                     g.DrawString("SORTING MODE", New Font("Calibri", 18, System.Drawing.FontStyle.Regular), Brushes.LightYellow, New PointF(10, 68))
                 ElseIf lcr_if.ReadSetupMeasurementType = LCR_PARAM_TYPE.PT_RECORD Then
                     If GUI_Rec_Count > 0 Then
