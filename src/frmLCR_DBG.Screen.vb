@@ -51,27 +51,25 @@ Partial Public Class frmLCR_DBG
                 End If
             End If
 
-            Dim q4, q5, q6, q7, q8, q9, q10, q11, q12, q13, q14, value, value_ref As Single
-            Dim txt1, txt2, txt3, txt4 As String
+            Dim r, l, c, z, rs, rp, d, q, theta, esr, dcr, value, value_ref As Single
+            Dim txt1, unit, cm, txt4 As String
             Dim scale_measurements As Integer
-            Dim x_nominal As Single
-            Dim digits_info As Integer
-            ' Every output is filled by reference. x_nominal is the main reading and txt2 its
-            ' unit, and both drive the range and letter choices below.
-            lcr_if.GetLogValues(digits_info, LCR_Frequency_str, txt3, q4, q5, q6, q7, q8, q9, q10, _
-                        q11, q12, q13, q14, x_nominal, txt2)
-            value = x_nominal
+            Dim measurementType As Integer
+            ' Every output is filled by reference. value is the main reading, and it and its unit
+            ' drive the range and letter choices below.
+            lcr_if.GetLogValues(measurementType, LCR_Frequency_str, cm, r, l, c, z, rs, rp, d, _
+                        q, theta, esr, dcr, value, unit)
 
             If lcr_if.ReadSetupMeasurementType = LCR_PARAM_TYPE.PT_Z Or
                     lcr_if.ReadSetupMeasurementType = LCR_PARAM_TYPE.PT_RESISTOR Or
                     lcr_if.ReadSetupMeasurementType = LCR_PARAM_TYPE.PT_CAPACITOR Then
                 ' The unit string from GetLogValues chooses the range code passed to
                 ' ComponentValueToString: 1 for mΩ, 2 for nH, 3 for pF and 4 for anything else.
-                If txt2 = "mΩ" Then
+                If unit = "mΩ" Then
                     Range = 1
-                ElseIf txt2 = "nH" Then
+                ElseIf unit = "nH" Then
                     Range = 2
-                ElseIf txt2 = "pF" Then
+                ElseIf unit = "pF" Then
                     Range = 3
                 Else
                     Range = 4
@@ -94,7 +92,7 @@ Partial Public Class frmLCR_DBG
             If lcr_if.GetMeasurementStatus = 0 Then
                 g.Clear(GUI_ScreenBackground)
                 If lcr_if.ReadSetupMeasurementType = LCR_PARAM_TYPE.PT_Z Or lcr_if.ReadSetupMeasurementType = LCR_PARAM_TYPE.PT_ESR Then
-                    If txt2 = "nH" Or txt2 = "pF" Then
+                    If unit = "nH" Or unit = "pF" Then
                         str = ""
                         If Not (lcr_if.ReadSetupMeasurementType = LCR_PARAM_TYPE.PT_ESR) Then
 
@@ -116,23 +114,23 @@ Partial Public Class frmLCR_DBG
                                     If lcr_if.ReadParamCircuitType = 1 Then
                                         txt1 = "Rs= "
                                         ' Multiplying by 1000 expresses the series value in the mΩ
-                                        ' units that scale 0 stands for, so q8 and q9 are taken to
+                                        ' units that scale 0 stands for, so rs and rp are taken to
                                         ' be in ohms.
-                                        value_ref = q8 * 1000
+                                        value_ref = rs * 1000
                                     Else
                                         txt1 = "Rp= "
-                                        value_ref = q9 * 1000
+                                        value_ref = rp * 1000
                                     End If
                                 ElseIf lcr_if.ReadSetupCircuitType = LCR_CIRCUIT_TYPE.CT_SERIES Then
                                     txt1 = "Rs= "
-                                    value_ref = q8 * 1000
+                                    value_ref = rs * 1000
                                 Else
                                     txt1 = "Rp= "
-                                    value_ref = q9 * 1000
+                                    value_ref = rp * 1000
                                 End If
                                 scale_measurements = 0
                                 ' Dividing by 1000 until the value is at most 1000 picks the unit
-                                ' below. Example: q8 = 2.5 gives 2500, one division gives 2.5 with
+                                ' below. Example: rs = 2.5 gives 2500, one division gives 2.5 with
                                 ' scale 1, drawn as "Rs= 2.5Ω". Exactly 1000 stays at scale 0, and
                                 ' a scale above 3 leaves txt4 unset, so no unit is appended.
                                 While value_ref > 1000
@@ -154,12 +152,12 @@ Partial Public Class frmLCR_DBG
                             Else
                                 ' Inductors show the quality factor and capacitors the dissipation
                                 ' factor, chosen by the unit of the main reading.
-                                If txt2 = "nH" Then
+                                If unit = "nH" Then
                                     txt1 = "Q= "
-                                    value_ref = q11
+                                    value_ref = q
                                 Else
                                     txt1 = "D= "
-                                    value_ref = q10
+                                    value_ref = d
                                 End If
                             End If
 
@@ -170,10 +168,10 @@ Partial Public Class frmLCR_DBG
                         End If
 
                     ElseIf lcr_if.ReadParamPrimaryType = LCR_PARAM_TYPE.PT_RESISTOR Or lcr_if.ReadParamPrimaryType = LCR_PARAM_TYPE.PT_Z Then
-                        g.DrawString(ComponentValueToString(q12, 0, 4, True), New Font("Calibri", 18, System.Drawing.FontStyle.Regular), Brushes.LightYellow, New PointF(10, 68))
+                        g.DrawString(ComponentValueToString(theta, 0, 4, True), New Font("Calibri", 18, System.Drawing.FontStyle.Regular), Brushes.LightYellow, New PointF(10, 68))
                     End If
                     If (lcr_if.ReadSetupMeasurementType = LCR_PARAM_TYPE.PT_ESR) Then
-                        g.DrawString(ComponentValueToString(q12, 0, 4, True), New Font("Calibri", 18, System.Drawing.FontStyle.Regular), Brushes.LightYellow, New PointF(10, 68))
+                        g.DrawString(ComponentValueToString(theta, 0, 4, True), New Font("Calibri", 18, System.Drawing.FontStyle.Regular), Brushes.LightYellow, New PointF(10, 68))
                     End If
 
                 ElseIf (lcr_if.ReadSetupMeasurementType = LCR_PARAM_TYPE.PT_SORTING) Then
@@ -278,11 +276,11 @@ Partial Public Class frmLCR_DBG
 
                 If lcr_if.ReadSetupMeasurementType = LCR_PARAM_TYPE.PT_Z Or lcr_if.ReadSetupMeasurementType = LCR_PARAM_TYPE.PT_RESISTOR Or lcr_if.ReadSetupMeasurementType = LCR_PARAM_TYPE.PT_CAPACITOR Then
 
-                    If txt2 = "mΩ" Then
+                    If unit = "mΩ" Then
                         txt1 = "R"
-                    ElseIf txt2 = "nH" Then
+                    ElseIf unit = "nH" Then
                         txt1 = "L"
-                    ElseIf txt2 = "pF" Then
+                    ElseIf unit = "pF" Then
                         txt1 = "C"
                     Else
                         txt1 = "?"
@@ -298,7 +296,7 @@ Partial Public Class frmLCR_DBG
                     txt1 = "DCR"
                     ' Forcing the unit after Range is computed keeps the S/P circuit marker below
                     ' from appearing, since that marker needs nH or pF.
-                    txt2 = "mΩ"
+                    unit = "mΩ"
 
                 ElseIf (lcr_if.ReadSetupMeasurementType = LCR_PARAM_TYPE.PT_CONTINUITY) Then
                     txt1 = "R "
@@ -344,7 +342,7 @@ Partial Public Class frmLCR_DBG
 
                 ' The S/P marker appears only for inductance or capacitance readings.
                 ' ReadParamCircuitType 1 means series, matching the Rs choice made earlier.
-                If (txt2 = "nH" Or txt2 = "pF") And Not (lcr_if.ReadSetupMeasurementType = LCR_PARAM_TYPE.PT_ESR) Then
+                If (unit = "nH" Or unit = "pF") And Not (lcr_if.ReadSetupMeasurementType = LCR_PARAM_TYPE.PT_ESR) Then
                     If lcr_if.ReadParamCircuitType = 1 Then
                         g.DrawString("S", New Font("s", 12, FontStyle.Bold), Brushes.LightYellow, New PointF(34, 54))
                     Else
