@@ -19,12 +19,12 @@ Partial Public Class frmLCR_DBG
         ' column 9, 10 or 11.
         Dim LoopCount As Integer
 
-        Dim maxTolerance As Single
+        Dim EarlierValue As Single
         Dim percentTolerance As Single
 
         Dim ValueDiff As Single
         Dim ReferenceVal As Single
-        Dim PreviousValue As Single
+        Dim LatestValue As Single
         Dim stepTime As Integer
 
         Dim lcrValue As Single
@@ -144,8 +144,8 @@ Partial Public Class frmLCR_DBG
 
                     ' The huge starting value keeps the first pass from meeting the 5% settling
                     ' test before two readings exist.
-                    maxTolerance = 1.0E+13
-                    PreviousValue = 0.00
+                    EarlierValue = 1.0E+13
+                    LatestValue = 0.00
 
                     Select Case cbMITolerance.Text
                         Case "0.5%"
@@ -169,26 +169,25 @@ Partial Public Class frmLCR_DBG
                     stepTime = 200
 
                     ' Repeats until two successive good readings differ by no more than 5% and the
-                    ' latest is at least 20 scaled units. maxTolerance holds the reading before
-                    ' the latest and PreviousValue holds the latest.
+                    ' latest is at least 20 scaled units.
                     Do
 
                         If lcr_if.GetPrimaryValue(lcrValue) = 0 Then
-                            maxTolerance = PreviousValue
-                            PreviousValue = lcrValue
+                            EarlierValue = LatestValue
+                            LatestValue = lcrValue
                         End If
 
                         ' Keeps the settling test from dividing by zero when the earlier reading
                         ' was zero.
-                        If maxTolerance = 0 Then
-                            maxTolerance = 0.000001
+                        If EarlierValue = 0 Then
+                            EarlierValue = 0.000001
                         End If
                         System.Windows.Forms.Application.DoEvents()
                         ' Relative error plus a fixed allowance of 10 scaled units. With a
                         ' reference of 1000 and a reading of 1005, ValueDiff is 0.005 + 0.01 =
                         ' 0.015, which fails a 1% tolerance, so small references need a closer
                         ' reading than the percentage alone suggests.
-                        ValueDiff = Math.Abs(1 - PreviousValue / ReferenceVal) + Math.Abs(10.0 / ReferenceVal)
+                        ValueDiff = Math.Abs(1 - LatestValue / ReferenceVal) + Math.Abs(10.0 / ReferenceVal)
 
                         stepTime -= 1
 
@@ -206,7 +205,7 @@ Partial Public Class frmLCR_DBG
                         Next
 
 
-                    Loop While (Math.Abs(1 - PreviousValue / maxTolerance) > 0.05) Or (PreviousValue < 20)
+                    Loop While (Math.Abs(1 - LatestValue / EarlierValue) > 0.05) Or (LatestValue < 20)
 
                     ' The comparison is strict, so a deviation equal to the tolerance fails.
                     If ValueDiff < percentTolerance Then
@@ -223,7 +222,7 @@ Partial Public Class frmLCR_DBG
                     End If
                     ' Signed deviation for display. A reading of 990 against 1000 gives -0.01,
                     ' shown as "-1.0000%".
-                    ValueDiff = PreviousValue / ReferenceVal - 1
+                    ValueDiff = LatestValue / ReferenceVal - 1
                     passTextOut = String.Format("{0:n4}", ValueDiff * 100.0) + "%"
                     m_mid_dataTable.Rows(mIcomponentIndex).SetField(Of String)(12, passTextOut)
 
@@ -231,14 +230,14 @@ Partial Public Class frmLCR_DBG
 
                         Case 0
 
-                            m_mid_dataTable.Rows(mIcomponentIndex).SetField(Of Double)(9, PreviousValue / 1000.0)
+                            m_mid_dataTable.Rows(mIcomponentIndex).SetField(Of Double)(9, LatestValue / 1000.0)
 
                         Case 1
 
-                            m_mid_dataTable.Rows(mIcomponentIndex).SetField(Of Double)(10, PreviousValue / 1000.0)
+                            m_mid_dataTable.Rows(mIcomponentIndex).SetField(Of Double)(10, LatestValue / 1000.0)
 
                         Case 2
-                            m_mid_dataTable.Rows(mIcomponentIndex).SetField(Of Double)(11, PreviousValue / 1000.0)
+                            m_mid_dataTable.Rows(mIcomponentIndex).SetField(Of Double)(11, LatestValue / 1000.0)
                         Case Else
                             txbMIStatus.Text = "Error #3"
                             Exit Sub
@@ -256,7 +255,7 @@ Partial Public Class frmLCR_DBG
                     GUI_Message = m_mid_dataTable.Rows(mIcomponentIndex).Field(Of String)(1) & " - " & m_mid_dataTable.Rows(mIcomponentIndex).Field(Of String)(13) & "@" & m_mid_dataTable.Rows(mIcomponentIndex).Field(Of String)(12)
 
                     GUI_Message_p = ("Ref. " + ComponentValueToString(ReferenceVal, 0, (cbMIPrimary.SelectedIndex + 1), True))
-                    GUI_Message_t = ComponentValueToString(PreviousValue, 0, (cbMIPrimary.SelectedIndex + 1), True)
+                    GUI_Message_t = ComponentValueToString(LatestValue, 0, (cbMIPrimary.SelectedIndex + 1), True)
                     GUI_Message_timer = 4
                     Invalidate()
                     System.Windows.Forms.Application.DoEvents()
