@@ -182,7 +182,7 @@ Public Class LCR_INTERFACE
 
         If m_secondary_type = 0 Then '  ANTBF_SEC_THETA
             theta = m_secondary_value
-            If m_circuit_mode = 1 Then ' ANTBF_CM_SERIES
+            If m_circuit_mode = LCR_CIRCUIT_TYPE.CT_SERIES Then
                 rs = m_secondary_value / 1000.0
                 cm = "SERIES"
             Else
@@ -194,14 +194,14 @@ Public Class LCR_INTERFACE
         ElseIf m_primary_type = 2 Then ' ANTBF_PRI_L
             ' The zero check keeps q Nothing instead of letting Single division yield infinity.
             If m_secondary_value <> 0.0 Then q = 1.0 / m_secondary_value
-            If m_circuit_mode = 1 Then ' ANTBF_CM_SERIES
+            If m_circuit_mode = LCR_CIRCUIT_TYPE.CT_SERIES Then
                 cm = "SERIES"
             Else
                 cm = "PARALLEL"
             End If
         ElseIf m_primary_type = 3 Then ' ANTBF_PRI_C
             d = m_secondary_value
-            If m_circuit_mode = 1 Then ' ANTBF_CM_SERIES
+            If m_circuit_mode = LCR_CIRCUIT_TYPE.CT_SERIES Then
                 cm = "SERIES"
             Else
                 cm = "PARALLEL"
@@ -254,7 +254,7 @@ Public Class LCR_INTERFACE
             End If
 
             If m_secondary_type = 0 Then '  ANTBF_SEC_THETA
-                If m_circuit_mode = 1 Then ' ANTBF_CM_SERIES
+                If m_circuit_mode = LCR_CIRCUIT_TYPE.CT_SERIES Then
                     rs = m_secondary_value / 1000.0
                     cm = "SERIES"
                 Else
@@ -266,14 +266,14 @@ Public Class LCR_INTERFACE
             ElseIf m_primary_type = 2 Then ' ANTBF_PRI_L
                 ' The meter sends 1/Q for L, as GetLogValues reads it.
                 If m_secondary_value <> 0.0 Then q = 1.0 / m_secondary_value
-                If m_circuit_mode = 1 Then ' ANTBF_CM_SERIES
+                If m_circuit_mode = LCR_CIRCUIT_TYPE.CT_SERIES Then
                     cm = "SERIES"
                 Else
                     cm = "PARALLEL"
                 End If
             ElseIf m_primary_type = 3 Then ' ANTBF_PRI_C
                 d = m_secondary_value
-                If m_circuit_mode = 1 Then ' ANTBF_CM_SERIES
+                If m_circuit_mode = LCR_CIRCUIT_TYPE.CT_SERIES Then
                     cm = "SERIES"
                 Else
                     cm = "PARALLEL"
@@ -1210,10 +1210,10 @@ Public Class LCR_INTERFACE
 
     'Basic send frame to/from LCR
     Public Function TestMessage() As Boolean
-        ' Sends command &H2, the same code as SET_MSM_SETUP, with whatever argument bytes are in
-        ' txrxBuff. Any reply with a valid checksum passes, ACK or not.
+        ' Sends SET_MSM_SETUP with whatever argument bytes are in txrxBuff. Any reply with a valid
+        ' checksum passes, ACK or not.
         Dim testByte As Byte
-        If (SendMessage(&H2, testByte) = 0) Then
+        If (SendMessage(SET_MSM_SETUP, testByte) = 0) Then
             Return True
         End If
         Return False

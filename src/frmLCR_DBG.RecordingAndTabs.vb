@@ -295,7 +295,7 @@ Partial Public Class frmLCR_DBG
         If (TabControlSettings.SelectedIndex = 1) Then
             Try
                 c_t = 0
-                If (lcr_if.GetSortValue(0, m_ref_value)) Then
+                If (lcr_if.GetSortValue(LCR_API.LCR_Sort_Value_t.SORT_VALUE_RS, m_ref_value)) Then
                     While (m_ref_value >= 1000)
                         m_ref_value /= 1000
                         c_t += 1
@@ -304,7 +304,7 @@ Partial Public Class frmLCR_DBG
                     txbInputR.Text = Convert.ToString(m_ref_value)
                 End If
                 c_t = 0
-                If (lcr_if.GetSortValue(1, m_ref_value)) Then
+                If (lcr_if.GetSortValue(LCR_API.LCR_Sort_Value_t.SORT_VALUE_LS, m_ref_value)) Then
                     While (m_ref_value >= 1000)
                         m_ref_value /= 1000
                         c_t += 1
@@ -313,7 +313,7 @@ Partial Public Class frmLCR_DBG
                     txbInputL.Text = Convert.ToString(m_ref_value)
                 End If
                 c_t = 0
-                If (lcr_if.GetSortValue(2, m_ref_value)) Then
+                If (lcr_if.GetSortValue(LCR_API.LCR_Sort_Value_t.SORT_VALUE_CS, m_ref_value)) Then
                     While (m_ref_value >= 1000)
                         m_ref_value /= 1000
                         c_t += 1

@@ -111,7 +111,7 @@ Partial Public Class frmLCR_DBG
                         If Not (lcr_if.ReadSetupMeasurementType = LCR_PARAM_TYPE.PT_ESR) Then
                             If lcr_if.ReadSetupSecondaryType = LCR_INFOPART_TYPE.IT_REAL Then
                                 If lcr_if.ReadSetupCircuitType = LCR_CIRCUIT_TYPE.CT_AUTO Then
-                                    If lcr_if.ReadParamCircuitType = 1 Then
+                                    If lcr_if.ReadParamCircuitType = LCR_CIRCUIT_TYPE.CT_SERIES Then
                                         txt1 = "Rs= "
                                         ' Multiplying by 1000 expresses the series value in the mΩ
                                         ' units that scale 0 stands for, so rs and rp are taken to
@@ -343,7 +343,7 @@ Partial Public Class frmLCR_DBG
                 ' The S/P marker appears only for inductance or capacitance readings.
                 ' ReadParamCircuitType 1 means series, matching the Rs choice made earlier.
                 If (unit = "nH" Or unit = "pF") And Not (lcr_if.ReadSetupMeasurementType = LCR_PARAM_TYPE.PT_ESR) Then
-                    If lcr_if.ReadParamCircuitType = 1 Then
+                    If lcr_if.ReadParamCircuitType = LCR_CIRCUIT_TYPE.CT_SERIES Then
                         g.DrawString("S", New Font("s", 12, FontStyle.Bold), Brushes.LightYellow, New PointF(34, 54))
                     Else
                         g.DrawString("P", New Font("s", 12, FontStyle.Bold), Brushes.LightYellow, New PointF(34, 54))

@@ -190,17 +190,17 @@ Partial Public Class frmLCR_DBG
                 m_ref_unit = "mΩ"
                 ' Only the resistance path also records m_ref_value_R.
                 m_ref_value_R = m_ref_value
-                lcr_if.SetSortValue(0, m_ref_value)
+                lcr_if.SetSortValue(LCR_API.LCR_Sort_Value_t.SORT_VALUE_RS, m_ref_value)
 
             ElseIf cbPrimary.SelectedIndex = 2 Then
                 m_ref_value = Convert.ToSingle(txbInputL.Text) * (1000 ^ cbLUnit.SelectedIndex)
                 m_ref_unit = "nH"
-                lcr_if.SetSortValue(1, m_ref_value)
+                lcr_if.SetSortValue(LCR_API.LCR_Sort_Value_t.SORT_VALUE_LS, m_ref_value)
 
             ElseIf cbPrimary.SelectedIndex = 3 Then
                 m_ref_value = Convert.ToSingle(txbInputC.Text) * (1000 ^ cbCUnit.SelectedIndex)
                 m_ref_unit = "pF"
-                lcr_if.SetSortValue(2, m_ref_value)
+                lcr_if.SetSortValue(LCR_API.LCR_Sort_Value_t.SORT_VALUE_CS, m_ref_value)
 
             End If
             lbCurrentValue.Text = ComponentValueToString(m_ref_value, 0, cbPrimary.SelectedIndex, False)
@@ -222,7 +222,7 @@ Partial Public Class frmLCR_DBG
                 m_ref_unit = "mΩ"
                 MyLog("m_ref_value =" & (Convert.ToSingle(txbInputR.Text) * (1000 ^ cbRUnit.SelectedIndex)))
                 Try
-                    If lcr_if.SetSortValue(0, m_ref_value) = False Then MsgBox("Cannot set sort value.")
+                    If lcr_if.SetSortValue(LCR_API.LCR_Sort_Value_t.SORT_VALUE_RS, m_ref_value) = False Then MsgBox("Cannot set sort value.")
 
                 Catch ex As Exception
                     MsgBox("Cannot set sort value.")
@@ -247,7 +247,7 @@ Partial Public Class frmLCR_DBG
                 m_ref_unit = "nH"
                 MyLog("m_ref_value =" & (Convert.ToSingle(txbInputL.Text) * (1000 ^ cbLUnit.SelectedIndex)))
                 Try
-                    If lcr_if.SetSortValue(1, m_ref_value) = False Then MsgBox("Cannot set sort value.")
+                    If lcr_if.SetSortValue(LCR_API.LCR_Sort_Value_t.SORT_VALUE_LS, m_ref_value) = False Then MsgBox("Cannot set sort value.")
 
                 Catch ex As Exception
                     MsgBox("Cannot set sort value.")
@@ -274,7 +274,7 @@ Partial Public Class frmLCR_DBG
                 MyLog("m_reference =" & (Convert.ToSingle(txbInputC.Text) * (1000 ^ cbCUnit.SelectedIndex)))
 
                 Try
-                    If lcr_if.SetSortValue(2, m_ref_value) = False Then MsgBox("Cannot set sort value.")
+                    If lcr_if.SetSortValue(LCR_API.LCR_Sort_Value_t.SORT_VALUE_CS, m_ref_value) = False Then MsgBox("Cannot set sort value.")
                 Catch ex As Exception
                     MsgBox("Cannot set sort value.")
                 End Try
