@@ -7,14 +7,11 @@ Public Class ExcelConnection
     ''' filepath. An empty workSheet keeps Excel's default sheet name.
     ''' </summary>
     Public Sub exportToNewExcel(dtTemp As DataTable, filepath As String, workSheet As String) ' export to a new excel
-        Dim fileVert As String
         Dim excelApp As Microsoft.Office.Interop.Excel.Application
         Dim xlWorkBooks As Microsoft.Office.Interop.Excel.Workbook
         Dim xlWorkSheets As Microsoft.Office.Interop.Excel.Worksheet
 
         Try
-            fileVert = filepath
-
             excelApp = New Microsoft.Office.Interop.Excel.Application
 
             xlWorkBooks = excelApp.Workbooks.Add
@@ -25,19 +22,18 @@ Public Class ExcelConnection
             End If
 
 
-            Dim dataTable1 = dtTemp
             Dim rowIndex As Integer = 0
             Dim columnIndex As Integer = 0
             'write column name in excel
-            For Each col As DataColumn In dataTable1.Columns
+            For Each col As DataColumn In dtTemp.Columns
                 columnIndex += 1
                 xlWorkSheets.Cells(1, columnIndex) = col.ColumnName
             Next
             'Write data table in excel spreadsheet
-            For Each row As DataRow In dataTable1.Rows
+            For Each row As DataRow In dtTemp.Rows
                 rowIndex += 1
                 columnIndex = 0
-                For Each col As DataColumn In dataTable1.Columns
+                For Each col As DataColumn In dtTemp.Columns
                     columnIndex += 1
                     ' Excel cells are 1-based and row 1 holds headers, so data row n lands in row
                     ' n+1; three rows fill rows 2 to 4.
@@ -45,7 +41,7 @@ Public Class ExcelConnection
                 Next
             Next
             xlWorkSheets.Columns.AutoFit()
-            xlWorkBooks.SaveAs(fileVert)
+            xlWorkBooks.SaveAs(filepath)
 
             ' SaveAs has already written the file, so closing without saving loses nothing.
             xlWorkBooks.Close(False)
@@ -78,19 +74,16 @@ Public Class ExcelConnection
     End Sub
     Public Sub exportToExistingExcel(dtTemp As DataTable, filepath As String, workSheet As String) ' export to an existing excel
         'Create COM Objects. Create a COM object for everything that is referenced
-        Dim fileVert As String
         Dim excelApp As Microsoft.Office.Interop.Excel.Application
         Dim xlWorkBooks As Microsoft.Office.Interop.Excel.Workbook
         Dim xlWorkSheets As Microsoft.Office.Interop.Excel.Worksheet
 
 
         Try
-            fileVert = filepath
-
             excelApp = New Microsoft.Office.Interop.Excel.Application
             xlWorkSheets = New Microsoft.Office.Interop.Excel.Worksheet
             Try
-                xlWorkBooks = excelApp.Workbooks.Open(fileVert, 0, False)
+                xlWorkBooks = excelApp.Workbooks.Open(filepath, 0, False)
             Catch ex As Exception
                 My.Application.Log.WriteEntry(DateTime.Now.ToString("yyyy/MM/dd HH:mm:ss") & " Exception while open work book:" & ex.Message)
                 ' A failed open is only logged, and the user sees no message.
@@ -116,20 +109,19 @@ Public Class ExcelConnection
             xlWorkSheets.UsedRange.SpecialCells(Microsoft.Office.Interop.Excel.XlCellType.xlCellTypeLastCell).Activate()
             Dim lastRowIndex As Integer = excelApp.ActiveCell.Row
             MessageBox.Show("Row index:" & lastRowIndex)
-            Dim dataTable1 = dtTemp
             Dim rowIndex As Integer = 0
             Dim columnIndex As Integer = 0
             'write column name in excel
-            For Each col As DataColumn In dataTable1.Columns
+            For Each col As DataColumn In dtTemp.Columns
                 columnIndex += 1
                 ' Headers always go to row 1, replacing what row 1 held.
                 xlWorkSheets.Cells(1, columnIndex) = col.ColumnName
             Next
             rowIndex = lastRowIndex
             'Write data table in excel spreadsheet
-            For Each row As DataRow In dataTable1.Rows
+            For Each row As DataRow In dtTemp.Rows
                 columnIndex = 0
-                For Each col As DataColumn In dataTable1.Columns
+                For Each col As DataColumn In dtTemp.Columns
                     columnIndex += 1
                     xlWorkSheets.Cells(rowIndex + 1, columnIndex) = row(col.ColumnName)
                 Next

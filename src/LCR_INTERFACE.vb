@@ -63,7 +63,7 @@ Public Class LCR_INTERFACE
 
     Private Sub MyLog(ByVal msg As String)
 
-        Try ' V1
+        Try
             My.Application.Log.WriteEntry(
                 DateTime.Now.ToString("yyyy/MM/dd HH:mm:ss") & " XXX " & msg
                 )

@@ -120,11 +120,7 @@ Partial Public Class frmLCR_DBG
 
                     Application.DoEvents()
 
-                    Dim msg As String
-
-                    msg = "Test Component: " + m_mid_dataTable.Rows(mIcomponentIndex).Field(Of String)(1)
-
-                    Dim reply As MsgBoxResult = MsgBox(msg, MsgBoxStyle.OkCancel)
+                    Dim reply As MsgBoxResult = MsgBox("Test Component: " + m_mid_dataTable.Rows(mIcomponentIndex).Field(Of String)(1), MsgBoxStyle.OkCancel)
 
 
                     GUI_ScreenBackground = GUI_ScrBg_IDLE

@@ -94,11 +94,7 @@ Partial Public Class frmLCR_DBG
 
         str = "[ " & "m_r:" & m_r & ",m_l:" & m_l & ",m_c:" & m_c & ",m_z:" & m_z & ",m_rs:" & m_rs & ",m_rp:" & m_rp & ",m_theta:" & m_theta & ",m_d:" & m_d & ",m_q:" & m_q & ",m_esr:" & m_esr & ",m_dcr:" & m_dcr & ",m_filter_value1:" & m_filter_value1 & ",m_filter_value2:" & m_filter_value2 & ",m_value:" & m_value & ",m_unit:" & m_unit & "]"
 
-        Dim retStr As String
-
-        retStr = "Log innner variables:" & str
-
-        Return retStr
+        Return "Log innner variables:" & str
 
     End Function
 

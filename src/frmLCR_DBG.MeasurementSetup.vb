@@ -45,7 +45,7 @@ Partial Public Class frmLCR_DBG
                 ' unit. A value needing more steps than the list holds makes SelectedIndex throw,
                 ' and the catch below then skips every later read.
                 While (m_ref_value >= 1000)
-                    m_ref_value = CSng(m_ref_value / 1000)
+                    m_ref_value /= 1000
                     I += 1
                 End While
                 cbRUnit.SelectedIndex = I
@@ -56,7 +56,7 @@ Partial Public Class frmLCR_DBG
             I = 0
             If (lcr_if.GetSortValue(LCR_API.LCR_Sort_Value_t.SORT_VALUE_LS, m_ref_value)) Then
                 While (m_ref_value >= 1000)
-                    m_ref_value = CSng(m_ref_value / 1000)
+                    m_ref_value /= 1000
                     I += 1
                 End While
                 cbLUnit.SelectedIndex = I
@@ -67,7 +67,7 @@ Partial Public Class frmLCR_DBG
             I = 0
             If (lcr_if.GetSortValue(LCR_API.LCR_Sort_Value_t.SORT_VALUE_CS, m_ref_value)) Then
                 While (m_ref_value >= 1000)
-                    m_ref_value = CSng(m_ref_value / 1000)
+                    m_ref_value /= 1000
                     I += 1
                 End While
                 cbCUnit.SelectedIndex = I
@@ -625,7 +625,7 @@ Partial Public Class frmLCR_DBG
                         ' unit, e.g. "4.7" with index 1 gives 4700 mΩ. Convert.ToSingle uses the
                         ' current culture, so the decimal separator follows the Windows locale.
                         ' Text it cannot parse lands in the outer catch.
-                        m_ref_value = CSng(Convert.ToSingle(txbInputR.Text) * (1000 ^ cbRUnit.SelectedIndex))
+                        m_ref_value = Convert.ToSingle(txbInputR.Text) * (1000 ^ cbRUnit.SelectedIndex)
                         m_ref_unit = "mΩ"
                         MyLog("m_ref_value =" + CType(Convert.ToSingle(txbInputR.Text) * (1000 ^ cbRUnit.SelectedIndex), String))
 
@@ -676,7 +676,7 @@ Partial Public Class frmLCR_DBG
 
                 Else
                     Try
-                        m_ref_value = CSng(Convert.ToSingle(txbInputL.Text) * (1000 ^ cbLUnit.SelectedIndex))
+                        m_ref_value = Convert.ToSingle(txbInputL.Text) * (1000 ^ cbLUnit.SelectedIndex)
                         m_ref_unit = "nH"
                         MyLog("m_ref_value =" + CType(Convert.ToSingle(txbInputL.Text) * (1000 ^ cbLUnit.SelectedIndex), String))
 
@@ -721,7 +721,7 @@ Partial Public Class frmLCR_DBG
 
                 Else
                     Try
-                        m_ref_value = CSng(Convert.ToSingle(txbInputC.Text) * (1000 ^ cbCUnit.SelectedIndex))
+                        m_ref_value = Convert.ToSingle(txbInputC.Text) * (1000 ^ cbCUnit.SelectedIndex)
                         m_ref_unit = "pF"
                         MyLog("m_reference =" + CType(Convert.ToSingle(txbInputC.Text) * (1000 ^ cbCUnit.SelectedIndex), String))
 

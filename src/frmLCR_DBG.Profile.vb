@@ -373,10 +373,7 @@ Partial Public Class frmLCR_DBG
         txbMIInputL.Enabled = True
         txbMIInputC.Text = ""
         txbMIInputC.Enabled = True
-        Dim ref_value As Single
-
-        ref_value = 0
-        MID_ADD(txbMIComponent.Text, CStr(cbMIPrimary.SelectedItem), CStr(cbMIFreq.SelectedItem), CStr(cbMITolerance.SelectedItem), ref_value)
+        MID_ADD(txbMIComponent.Text, CStr(cbMIPrimary.SelectedItem), CStr(cbMIFreq.SelectedItem), CStr(cbMITolerance.SelectedItem), 0)
 
         dgvLCRZ.DataSource = m_mid_dataTable
     End Sub

@@ -1,10 +1,6 @@
 Partial Public Class frmLCR_DBG
     Inherits System.Windows.Forms.Form
 
-    ''mid function
-
-    'mark rT, mT
-
     Public Function ComponentValueToString(ByVal c_val As Single,
                                            ByVal c_val_order As Integer,
                                            ByVal c_type As Integer,

@@ -435,10 +435,9 @@ Partial Public Class frmLCR_DBG
         ' operator confirms. Only a read-back of 3 counts as a pass.
         lcr_if.SetCalConfig(15, 1)
         If lcr_if.GUI_UpdateCal Then
-            Dim yn As MsgBoxResult
             ' MsgBox blocks until the operator has opened the probes, so step 2 is sent only after
             ' that.
-            yn = MsgBox("Open LCR-Pro1 probes and press OK")
+            MsgBox("Open LCR-Pro1 probes and press OK")
             lcr_if.SetCalConfig(15, 2)
             If lcr_if.GUI_UpdateCal Then
                 GUI_Message = "Calibrating..."
@@ -472,7 +471,7 @@ Partial Public Class frmLCR_DBG
         ' pass.
         lcr_if.SetCalConfig(15, 6)
         If lcr_if.GUI_UpdateCal Then
-            Dim yn As MsgBoxResult = MsgBox("Shorten LCR-Pro1 probes and press OK")
+            MsgBox("Shorten LCR-Pro1 probes and press OK")
             lcr_if.SetCalConfig(15, 7)
             ' If the meter rejects step 7, nothing is shown and the handler ends.
             If lcr_if.GUI_UpdateCal Then

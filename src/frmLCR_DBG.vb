@@ -1,6 +1,5 @@
 Imports System.IO.Ports
 Imports System.Threading
-Imports LCR_RS232_IF
 Imports System.ComponentModel
 Imports Newtonsoft.Json.Linq
 
